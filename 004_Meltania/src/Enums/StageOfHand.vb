@@ -15,5 +15,6 @@ Public Enum StageOfHand
     Flop = 1
     Turn = 2
     River = 3
+    Count = 4
 End Enum
 End Namespace

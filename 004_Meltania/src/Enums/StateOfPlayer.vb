@@ -14,5 +14,8 @@ Public Enum StateOfPlayer
     ''' InTheGame is the only non-negative state; every other state is below zero.
     ''' </summary>
     InTheGame = 0
+    DealerButtonPlayer = 1
+    Sittingout = -5
+    Waitingatbigblind = -6
 End Enum
 End Namespace

@@ -157,34 +157,34 @@ Friend MustInherit Class CalcEnumeration
         End If
         Dim j As Integer
         For t = 0 To 4
-            If GetBridgeCard(t).GetCardValueHuman = -1 Then
+            If GetBridgeCard(t).Number(inKev) = -1 Then
                 _iteratedCards(t) = GetNextFreeCard(lowestStarterValue)
                 _cardsInUseManipulated(_iteratedCards(t)) = 1
                 _manipulateTheseCards(t) = 1
             Else
-                _iteratedCards(t) = GetBridgeCard(t).GetCardValueHuman
+                _iteratedCards(t) = GetBridgeCard(t).Number(inKev)
             End If
         Next
         j = 5
         For t = 0 To NrPlayers - 1
             'First Card of Player 
-            If Players(t).GetPocket(0).GetCardValueHuman = -1 Then
+            If Players(t).GetPocket(0).Number(inKev) = -1 Then
                 _iteratedCards(j) = GetNextFreeCard(lowestStarterValue)
                 _cardsInUseManipulated(_iteratedCards(j)) = 1
                 _manipulateTheseCards(j) = 1
             Else
-                _iteratedCards(j) = Players(t).GetPocket(0).GetCardValueHuman
+                _iteratedCards(j) = Players(t).GetPocket(0).Number(inKev)
                 ' Counts fixed pocket cards for CheckIfOnlyBridge.
                 _numberUsedPlayersCards += 1
             End If
             'Second Card of Player 
             j += 1
-            If Players(t).GetPocket(1).GetCardValueHuman = -1 Then
+            If Players(t).GetPocket(1).Number(inKev) = -1 Then
                 _iteratedCards(j) = GetNextFreeCard(lowestStarterValue)
                 _cardsInUseManipulated(_iteratedCards(j)) = 1
                 _manipulateTheseCards(j) = 1
             Else
-                _iteratedCards(j) = Players(t).GetPocket(1).GetCardValueHuman
+                _iteratedCards(j) = Players(t).GetPocket(1).Number(inKev)
                 _numberUsedPlayersCards += 1
             End If
             j += 1

@@ -38,7 +38,7 @@ Partial Friend Class FormEvaluator
             If inWhichPlayer Is Nothing Then 'CardOnBoard
                 _cardDeck.GiveCardBackToDeck(_bridge.GetBridgeCard(whichCardNr))
                 _bridge.SetBridgeCard(whichCardNr, newCard)
-                _bridge.Item(whichCardNr).Image = newCard.Image
+                _bridge.BridgeCardPicturebox(whichCardNr).Image = newCard.Image
             Else 'PlayersCard
                 _cardDeck.GiveCardBackToDeck(inWhichPlayer.GetPocket(whichCardNr))
                 inWhichPlayer.SetPocket(newCard, whichCardNr)
@@ -236,11 +236,11 @@ Partial Friend Class FormEvaluator
         If displayPicture Is _bridge0 Or displayPicture Is _bridge1 Or displayPicture Is _bridge2 Or displayPicture Is _bridge3 Or displayPicture Is _bridge4 Then
             Dim cardIndex As Integer = Convert.ToInt32(Mid(displayPicture.Name, 7, 1), CultureInfo.InvariantCulture)
             ' A value of -1 marks an empty slot, and an empty slot cannot be dragged.
-            If _bridge.GetBridgeCard(cardIndex).GetCardValueOrSuit(True) = -1 Then Exit Sub 'ohne Karte etwas ziehen geht nicht
+            If _bridge.GetBridgeCard(cardIndex).Number(True) = -1 Then Exit Sub 'ohne Karte etwas ziehen geht nicht
         Else
             Dim playerNumber As Integer = Convert.ToInt32(Mid(displayPicture.Name, 4, 1), CultureInfo.InvariantCulture)
             Dim playerCardNumber As Integer = Convert.ToInt32(Mid(displayPicture.Name, 6, 1), CultureInfo.InvariantCulture) - 1
-            If _evalPlayers(playerNumber).GetPocket(playerCardNumber).GetCardValueOrSuit(True) = -1 Then Exit Sub 'ohne Karte etwas ziehen geht nicht
+            If _evalPlayers(playerNumber).GetPocket(playerCardNumber).Number(True) = -1 Then Exit Sub 'ohne Karte etwas ziehen geht nicht
         End If
         _mouseIsDown = True
     End Sub
@@ -300,7 +300,7 @@ Partial Friend Class FormEvaluator
 
         ' The target's previous card goes into the slot the drag started from.
         If draggedFromPlayerNum = -1 Then
-            _bridge.Item(draggedFromCardNum).Image = draggedIntoCard.Image
+            _bridge.BridgeCardPicturebox(draggedFromCardNum).Image = draggedIntoCard.Image
             _bridge.SetBridgeCard(draggedFromCardNum, draggedIntoCard)
         Else
             _evalPlayers(draggedFromPlayerNum).SetPocket(draggedIntoCard, draggedFromCardNum)
@@ -619,7 +619,7 @@ Partial Friend Class FormEvaluator
         ' Up to ten dead cards. Empty slots are skipped, and an empty list adds no element.
         For Index = 0 To 9
             Dim pokerCard As Card = _formDeadCards.GetDeadCard(Index)
-            If pokerCard.GetCardValueOrSuit(True) <> -1 Then
+            If pokerCard.Number(True) <> -1 Then
                 cardElement = doc.CreateElement("card")
                 Try
                     cardElement.SetAttribute("cardname", pokerCard.Name)
@@ -644,7 +644,7 @@ Partial Friend Class FormEvaluator
         ' Board slots 0 to 4. An empty board adds no element.
         For Index = 0 To 4
             Dim pokerCard As Card = _bridge.GetBridgeCard(Index)
-            If pokerCard.GetCardValueOrSuit(True) <> -1 Then
+            If pokerCard.Number(True) <> -1 Then
                 cardElement = doc.CreateElement("card")
                 Try
                     cardElement.SetAttribute("cardname", pokerCard.Name)
@@ -673,7 +673,7 @@ Partial Friend Class FormEvaluator
             playerElement = doc.CreateElement("player")
             For pocketCardIndex = 0 To 1
                 Dim pokerCard As Card = _evalPlayers(playerIndex).GetPocket(pocketCardIndex)
-                If pokerCard.GetCardValueOrSuit(True) <> -1 Then
+                If pokerCard.Number(True) <> -1 Then
                     cardElement = doc.CreateElement("card")
                     Try
                         cardElement.SetAttribute("cardname", pokerCard.Name)

@@ -375,7 +375,7 @@ Public NotInheritable Class CurrentHandState
             ' A dealer chosen in the options is taken only if that player is still InGame.
             ' Otherwise the button moves on as usual. In both cases the choice is cleared so it is
             ' not applied again.
-            If inFormOptions.NewDealer.GetStateOfPlayer = StateOfPlayer.InGame Then
+            If inFormOptions.NewDealer.GetStateOfPlayer = StateOfPlayer.InTheGame Then
                 _dealer = inFormOptions.NewDealer
             Else
                 _dealer = _tableLogic.TablePlayersManager.GetNextPlayer(_dealer, NextPlayerMode.OnlyInTheGame) 'dealermode

@@ -42,7 +42,7 @@ Friend Class GameType
         _myCashOrTounrey = inCashOrToruney
         _networkType = inNetworktype
         'Initialize for Cash game
-        If inCashOrToruney = CashOrTounrey.Cash Then
+        If inCashOrToruney = CashOrTounrey.Cashgame Then
             _afterwards = BlindsAfterListEnd.NoneCashgame
             _raiseByAfterNumeric = 0
             _increaseEvery = 0

@@ -214,7 +214,7 @@ Namespace Gameplay
             Dim txt2268 As New Common.LanguageStrings(Environment.NewLine, False, True)
             Select Case CurrentHandState.GetHandStage
 
-                Case StageOfHand.AfterRiver
+                Case StageOfHand.Preflop
                     txt2268.AddFormatString("strStageCompleted", True, CurrentHandState.NameOfCurrentStage, Nothing, Nothing)
                 Case Else
                     txt2268.AddFormatString("strStageAfterCompleted", True, CurrentHandState.NameOfCurrentStage, Nothing, Nothing)

@@ -28,7 +28,7 @@ Friend Class StackPictureBox
     ''' </summary>
     Private Shared ReadOnly Chips() As Integer = {1000000000, 500000000, 100000000, 50000000, 10000000, 5000000, 1000000, 500000, 100000, 50000, 10000, 5000, 1000, 500, 100, 50, 10, 5, 1}
 
-    Private Sub IStackPictureBox_ZeichneStack(inStack As Integer) Implements Common.IStackPictureBox.ZeichneStack
+    Private Sub IStackPictureBox_ZeichneStack(inStack As Integer) Implements IStackPictureBox.ZeichneStack
         Dim MyBitmap As Bitmap
         If _printVertikal Then
             MyBitmap = New Bitmap(25, 180, Imaging.PixelFormat.Format32bppArgb)
@@ -316,7 +316,7 @@ Friend Class StackPictureBox
     ''' Unlike the stack drawing, this waits: EndInvoke blocks until the UI thread has run the
     ''' reset.
     ''' </summary>
-    Private Sub IStackPictureBox_ReinitStackPicture() Implements Common.IStackPictureBox.ReinitStackPicture
+    Private Sub IStackPictureBox_ReinitStackPicture() Implements IStackPictureBox.ReinitStackPicture
         If InvokeRequired() Then
 
             Dim mdDele As New ReinitStackPictureDelegate(AddressOf ReinitMyStackPicture)
@@ -340,7 +340,7 @@ Friend Class StackPictureBox
     ''' <summary>
     ''' Blocks the calling thread until the UI thread has disposed the control.
     ''' </summary>
-    Private Sub IStackPictureBox_DisposeMe() Implements Common.IStackPictureBox.DisposeMe
+    Private Sub IStackPictureBox_DisposeMe() Implements IStackPictureBox.DisposeMe
         If InvokeRequired() Then
 
             Dim mdDisposeDele As New DisposeDelegate(AddressOf MyDisposeMe)

@@ -521,7 +521,7 @@ Namespace Gameplay
             ' Confirmation is asked only when folding is free, that is when nothing is owed and
             ' checking would be possible, and only if message boxes are enabled.
             If _currentHandState.GetCurrentPlayer.GetOwesPotts = 0 Then
-                If _formOptions.MessageBoxDetail > MessageBoxDetail.NoMessageBoxes Then
+                If _formOptions.MessageBoxDetail > MessageFrequency.NoMsgBoxes Then
                     If CInt(MsgBox(My.Resources.Sprache.strConfirmFold, MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Resources.Sprache.strConfirmFoldHeadline)) = MsgBoxResult.No Then
                         Exit Sub
                     End If
@@ -586,7 +586,7 @@ Namespace Gameplay
         ''' Returns False if the user declines, in which case nothing is changed.
         ''' </summary>
         Friend Function QuitGame() As Boolean
-            If _formOptions.MessageBoxDetail > CInt(MessageBoxDetail.NoMessageBoxes) Then
+            If _formOptions.MessageBoxDetail > CInt(MessageFrequency.NoMsgBoxes) Then
                 If MsgBox(My.Resources.Sprache.strQuit, MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Resources.Sprache.strHeadlineQuit) = MsgBoxResult.No Then
                     Return False
                 End If

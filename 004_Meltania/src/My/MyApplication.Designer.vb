@@ -11,7 +11,7 @@ Namespace My
         End Sub
 
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.Meltania.frmWelcome
+            Me.MainForm = Global.Meltania.FormWelcome
         End Sub
 
     End Class

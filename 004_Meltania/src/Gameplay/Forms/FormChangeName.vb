@@ -12,7 +12,7 @@ Friend Class FormChangeName
     Private _newName As String
     ReadOnly _playerToChange As Players.TablePlayer
 
-    Friend ReadOnly Property NewName() As String
+    Friend ReadOnly Property NewName() As String Implements IFormChangeName.NewName
         Get
             Return _newName
         End Get

@@ -377,7 +377,7 @@ Friend Class FormOfflineOptions
     ''' show here.
     ''' </summary>
     Private ReadOnly Property Item( _
-        ByVal inPlayerNr As Integer, ByVal inCardNr As Integer) As Card Implements IFormOfflineOptions.Item
+        ByVal inPlayerNr As Integer, ByVal inCardNr As Integer) As Card Implements IFormOfflineOptions.GetAlwaysPocketsChosen
         Get
             Return SavedData.GetAlwaysPocketsChosen()(inPlayerNr,
                                                       inCardNr)

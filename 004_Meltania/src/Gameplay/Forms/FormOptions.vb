@@ -246,25 +246,25 @@ Namespace Gameplay.Forms
             Close()
         End Sub
 
-        Friend ReadOnly Property AutoMuck() As Boolean
+        Friend ReadOnly Property AutoMuck() As Boolean Implements IFormOptions.AutoMuck
             Get
                 Return _savedData.AutoMuck
             End Get
         End Property
 
-        Friend ReadOnly Property Sounds() As Boolean
+        Friend ReadOnly Property Sounds() As Boolean Implements IFormOptions.Sounds
             Get
                 Return _savedData.Sounds
             End Get
         End Property
 
-        Friend ReadOnly Property Speed() As Byte
+        Friend ReadOnly Property Speed() As Byte Implements IFormOptions.Speed
             Get
                 Return _savedData.Speed
             End Get
         End Property
 
-        Friend Property MessageBoxDetail() As MessageFrequency
+        Friend Property MessageBoxDetail() As MessageFrequency Implements IFormOptions.MessageBoxDetail
             Get
                 Return _savedData.MessageBoxDetail
             End Get

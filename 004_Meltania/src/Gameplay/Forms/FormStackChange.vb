@@ -8,7 +8,7 @@ Friend Class FormStackChange
     ''' </summary>
     Private _newStackSize As Integer
 
-    Friend ReadOnly Property NewStackSize() As Integer
+    Friend ReadOnly Property NewStackSize() As Integer Implements IFormStackChange.NewStackSize
         Get
             Return Me._newStackSize
         End Get

@@ -90,6 +90,7 @@ Namespace Gameplay.Forms
     ''' </summary>
     Function ShowMeAsDialog() As DialogResult
     Sub DisposeMe()
+    ReadOnly Property NewStackSize As Integer
   End Interface
 
 
@@ -104,6 +105,11 @@ Namespace Gameplay.Forms
     ''' Show this form as dialog
     ''' </summary>
     Function ShowMeAsDialog() As DialogResult
+
+    ReadOnly Property AutoMuck As Boolean
+    ReadOnly Property Sounds As Boolean
+    ReadOnly Property Speed As Byte
+    Property MessageBoxDetail As MessageFrequency
 
   End Interface
 

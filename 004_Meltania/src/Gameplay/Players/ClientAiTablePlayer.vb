@@ -50,7 +50,7 @@ Namespace Gameplay.Players
             ' The base call runs first so GetPocket already returns the new card. The rank is set
             ' only when pocket 1 is being set and neither pocket reads -1; setting pocket 0 alone
             ' leaves it at 0.
-            If inWhichPocket = 1 AndAlso GetPocket(0).GetCardNumber(True) <> -1 AndAlso GetPocket(1).GetCardNumber(True) <> -1 Then _usedKi.SetHoleRank = HoleRank()
+            If inWhichPocket = 1 AndAlso GetPocket(0).Number(True) <> -1 AndAlso GetPocket(1).Number(True) <> -1 Then _usedKi.SetHoleRank = HoleRank()
         End Sub
 
         ''' <summary>

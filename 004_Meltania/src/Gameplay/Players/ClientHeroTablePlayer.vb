@@ -152,8 +152,8 @@ Friend MustInherit Class ClientHeroTablePlayer
         ' The base call goes first so that GetPocket(1) below already sees the new card.
         MyBase.SetPocket(inCard, inWhichPocket)
         ' Update the luck percentage if we have 2 pocket cards
-        If inWhichPocket = 1 AndAlso GetPocket(0).Value(True) <> -1 AndAlso _
-            GetPocket(1).Value(True) <> -1 Then UpdateMyPocketLuck()
+        If inWhichPocket = 1 AndAlso GetPocket(0).Number(True) <> -1 AndAlso _
+            GetPocket(1).Number(True) <> -1 Then UpdateMyPocketLuck()
     End Sub
 
     Protected ReadOnly Property MyClientTableLogic As ClientTableLogic

@@ -65,7 +65,7 @@ Namespace Gameplay.Players
                     For ii = 0 To 1
                         ' A slot with a negative card number has no fixed card and gets a random
                         ' free card instead.
-                        If inFormOfflineOptions(i, ii).GetCardNumber(True) >= 0 Then
+                        If inFormOfflineOptions(i, ii).Number(True) >= 0 Then
                             Dim myWantedCard As Card = inFormOfflineOptions(i, ii)
                             myWantedCard = inCardDeck.DealCard(myWantedCard)
                             Players(i).SetPocket(myWantedCard, ii)

@@ -77,7 +77,7 @@ Namespace Gameplay.Players
                     If TableLogic.CurrentHandState.GetNumberOfPlayers = 1 Then
                         Stack = oldShowStack
                         TableLogic.CurrentHandState.AddToNumberOfPlayers(1)
-                        If TableLogic.TableFormOptions.MessageBoxDetail > MessageBoxDetail.NoMessageBoxes Then
+                        If TableLogic.TableFormOptions.MessageBoxDetail > MessageFrequency.NoMsgBoxes Then
                             Module1.ShowMsgBox(My.Resources.Sprache.strAtLeastTwo, False)
                         End If
                     Else

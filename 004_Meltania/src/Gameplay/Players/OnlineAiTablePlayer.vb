@@ -45,6 +45,14 @@ Friend Class OnlineAiTablePlayer
     End Sub
 
     ''' <summary>
+    ''' Flies in a pocket card face down, as for the other seats this screen's user does not own.
+    ''' </summary>
+    Friend Overrides Sub FlyInPocketCard(ByVal inWhich As Integer, ByVal inOpenHandedCheat As Boolean)
+        If GetStateOfPlayer = Enums.StateOfPlayer.Folded Or GetStateOfPlayer = Enums.StateOfPlayer.Doesntplay Then Exit Sub
+        OnFlyInCardImage(Me, New EventArguments.PlayerTwoIntegersImageEventArgs(SeatNumber, inWhich, 1, My.Resources.Resources.back))
+    End Sub
+
+    ''' <summary>
     ''' Cancel all running calculation threads
     ''' </summary>
     Friend Overrides Sub CancelAllThreads()
