@@ -15,7 +15,7 @@ Friend Class FormWelcome
 
     Private Shared _openTables As Integer
     Private Shared _openShowdownCalcs As Integer
-    Private _aboutForm As FormAbout
+    Private _aboutForm As Forms.FormAbout
     Private _applicationIsClosingAlready As Boolean
 
     Public Sub New()
@@ -51,7 +51,7 @@ Friend Class FormWelcome
         Try
             ' Self-test with a fixed hand. Any other result means the library gives wrong ranks,
             ' and End stops the process at once.
-            If UnmanagedCode.Calc7(1, 2, 3, 4, 5, 6, 7) <> 159 Then
+            If UnmanagedCode.Calc7(73730, 81922, 69634, 98306, 16787479, 139523, 270853) <> 159 Then
                 ShowMsgBox(My.Resources.Sprache.strCorruptDll, False)
                 End
             End If
@@ -172,7 +172,7 @@ Friend Class FormWelcome
 
     Private Sub LblAbout_Click(sender As Object, e As EventArgs) Handles LblAbout.Click
         ' Each click opens a new About window; the field keeps only the most recent one.
-        _aboutForm = New FormAbout
+        _aboutForm = New Forms.FormAbout
         _aboutForm.Show()
     End Sub
 

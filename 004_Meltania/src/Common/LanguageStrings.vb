@@ -41,7 +41,7 @@ Public Class LanguageStrings
     ''' <summary>Calls several things in the Constructor.</summary>
     Private Sub CommonConstructorCalls()
         'Initialise _rm for detecting different languages:
-        _rm = New Resources.ResourceManager("MeltaNia.Sprache",
+        _rm = New Resources.ResourceManager("Meltania.Sprache",
                                             System.Reflection.Assembly.GetExecutingAssembly())
 
         'Initialise _languageStrings, and pay due respect to those languages

@@ -87,7 +87,7 @@ Friend Module Module1
     ''' <param name="inInformation">Is true if an information and false if
     ''' either of an warning/error.</param>
     Friend Sub ShowMsgBox(messageText As String, inInformation As Boolean)
-        Dim formMessageBox As New FormMessageBox(inInformation, messageText)
+        Dim formMessageBox As New Forms.FormMessageBox(inInformation, messageText)
         formMessageBox.BringToFront()
         ' ShowDialog blocks until the form closes. A form shown modally is not disposed on
         ' closing, hence the Dispose call.
@@ -131,6 +131,7 @@ Friend Module Module1
     ''' culture of language (decimal "." = delimiter).</summary>
     ''' <param name="inToConvert">The integer to convert.</param>
     ''' <returns>The converted string.</returns>
+    <System.Runtime.CompilerServices.Extension>
     Friend Function Int2String(inToConvert As Integer) As String
         ' The invariant culture fixes the negative sign, so -5 always gives "-5".
         Return Convert.ToString(inToConvert, Globalization.CultureInfo.InvariantCulture)

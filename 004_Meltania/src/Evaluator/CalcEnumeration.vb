@@ -157,12 +157,12 @@ Friend MustInherit Class CalcEnumeration
         End If
         Dim j As Integer
         For t = 0 To 4
-            If GetBridgeCard(t).Number(inKev) = -1 Then
+            If Bridge.GetBridgeCard(t).Number(inKev) = -1 Then
                 _iteratedCards(t) = GetNextFreeCard(lowestStarterValue)
                 _cardsInUseManipulated(_iteratedCards(t)) = 1
                 _manipulateTheseCards(t) = 1
             Else
-                _iteratedCards(t) = GetBridgeCard(t).Number(inKev)
+                _iteratedCards(t) = Bridge.GetBridgeCard(t).Number(inKev)
             End If
         Next
         j = 5

@@ -90,7 +90,7 @@ Friend Class FormDeadCards
 
     Private Sub BtnClearAll_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnClearAll.Click
         For number As Integer = 0 To 9
-            If _tempDeadCards(number).Value <> -1 Then
+            If _tempDeadCards(number).Number(True) <> -1 Then
                 _deadCardPictureBoxes(number).Image = My.Resources.back
                 _chosenDeadCardDeck.GiveCardBackToDeck(_tempDeadCards(number))
                 _tempDeadCards(number) = New Card(-1)

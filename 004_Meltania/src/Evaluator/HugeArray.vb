@@ -167,6 +167,18 @@ Friend Class HugeArray
 #Region "Include"
 
     ''' <summary>
+    ''' The codes CheckIfValidFileIsThere returns.
+    ''' </summary>
+    Friend Enum State As Byte
+        ''' <summary>The file is there with the expected size and can be read.</summary>
+        Ok = 0
+        ''' <summary>No valid file, and the user declined to create one.</summary>
+        UserWasAsked = 1
+        ''' <summary>No valid file, and the user agreed to create it.</summary>
+        FileIsMissing = 2
+    End Enum
+
+    ''' <summary>
     ''' Returns 0 when the file has the expected size, 2 when the user agrees to create it, 1
     ''' otherwise.
     ''' </summary>

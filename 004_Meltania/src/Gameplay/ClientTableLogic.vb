@@ -386,7 +386,7 @@ Friend NotInheritable Class ClientTableLogic
         TablePlayersManager.DoOpticalDealing(CurrentHandState.GetDealer, False)
     End Sub
 
-    Friend ReadOnly Property GetHeroOnlinePlayer As OnlineTablePlayer
+    Friend ReadOnly Property GetHeroOnlinePlayer As OnlineTablePlayer Implements IOnlineTableLogic.GetHeroOnlinePlayer
         Get
             Return CType(TablePlayersManager.GetHeroPlayer, OnlineTablePlayer)
         End Get

@@ -28,5 +28,10 @@ Friend Interface IOnlineTableLogic
     ''' </summary>
     Sub DealWithInvalidMessage(ByVal receivedText As String, ByVal inConcernedPlayer As OnlineTablePlayer)
 
+    ''' <summary>
+    ''' The hero player of this table as an online player (the writer of the local chat lines).
+    ''' </summary>
+    ReadOnly Property GetHeroOnlinePlayer As OnlineTablePlayer
+
 End Interface
 End Namespace

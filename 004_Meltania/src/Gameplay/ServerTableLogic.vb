@@ -294,7 +294,7 @@ Friend NotInheritable Class ServerTableLogic
                             ' A client sending a server-to-client-only message is marked offline,
                             ' disconnected with PlayerKicked, and the kick is spread to the
                             ' others.
-                            If expmessage.Direction = OnlineMessageDirection.FromServerToClientOnly Then
+                            If expmessage.Direction = SendDirection.ServerToClient Then
                                 'client has no right to send me a message like this.
                                 remPlayer.SetOfflineState(True)
                                 remPlayer.SenderAndReceiver.ShutMeDown(ShutDownReason.PlayerKicked)
@@ -405,7 +405,7 @@ Friend NotInheritable Class ServerTableLogic
     ''' <summary>
     ''' The hero player of this table as an online player.
     ''' </summary>
-    Public ReadOnly Property GetHeroOnlinePlayer() As OnlineTablePlayer
+    Public ReadOnly Property GetHeroOnlinePlayer() As OnlineTablePlayer Implements IOnlineTableLogic.GetHeroOnlinePlayer
         Get
             ' DirectCast throws InvalidCastException if the hero is not an OnlineTablePlayer; a
             ' hero of Nothing gives Nothing.

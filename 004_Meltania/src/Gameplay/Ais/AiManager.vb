@@ -152,7 +152,7 @@ Friend Class AiManager
         Return AppDomain.CreateDomain(name, Nothing, ads, rights)
     End Function
 
-    Friend Sub SetDependencis(inCurrentHandState As CurrentHandState, inFormDebugWindow As FormDebugWindow,
+    Friend Sub SetDependencis(inCurrentHandState As CurrentHandState, inFormDebugWindow As IFormDebugWindow,
                               inPotsManager As PotsManager, inPlayersManager As PlayersManager)
 
         ' Only the instances created in the constructor are wired here. Later instances from

@@ -52,9 +52,9 @@ Friend Class FormAiPropertiesLogic
         _dt.Clear()
         Dim player As OfflineAiTablePlayer = _offlinePlayersManager.GetOfflineAiTablePlayerByName(inSelectedPlayerName)
         ' A pending choice for this seat is shown instead of the AI it currently uses.
-        If _changedPlayersAis(player.SeatNumber) IsNot Nothing Then
+        If _changedPlayersAis(player.SeatNumber - 1) IsNot Nothing Then
             'There was a change before
-            CreateDataTableFromAi(_changedPlayersAis(player.SeatNumber))
+            CreateDataTableFromAi(_changedPlayersAis(player.SeatNumber - 1))
             Return _dt
         End If
         _currentlyDisplayedAi = player.UsedKi
@@ -146,6 +146,9 @@ Friend Class FormAiPropertiesLogic
     Friend Function GetOfflineAiPlayers() As List(Of String)
         Dim offlineAis As New List(Of String)
         For Each pl As OfflineAiTablePlayer In _offlinePlayersManager.GetOfflineAiTablePlayers
+            ' Combo index k is entry k of _changedPlayersAis, which ChangeAiForPlayers applies to
+            ' seat k + 1; an AI hero on seat 0 has no entry.
+            If pl.SeatNumber = 0 Then Continue For
             offlineAis.Add(pl.NameofPlayer)
         Next
         Return offlineAis

@@ -105,7 +105,7 @@ Partial Friend Class FormJoinGame
         Catch ex As Exception When TypeOf ex Is ArgumentNullException OrElse _
                                    TypeOf ex Is SocketException OrElse _
                                    TypeOf ex Is ObjectDisposedException OrElse _
-                                   TypeOf ex Is Security.SecurityException OrElse _
+                                   TypeOf ex Is System.Security.SecurityException OrElse _
                                    TypeOf ex Is InvalidOperationException
             AddToLog(ex.Message)
             e.Cancel = True

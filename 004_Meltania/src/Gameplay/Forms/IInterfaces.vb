@@ -82,6 +82,8 @@ Namespace Gameplay.Forms
     ''' </summary>
     Sub DisposeMe()
 
+    ReadOnly Property NewName As String
+
   End Interface
 
   Friend Interface IFormStackChange

@@ -6,6 +6,11 @@ Namespace Gameplay.OnlineMessages
     Friend MustInherit Class RegularMessage
         Inherits OnlineMessage
 
+        ''' <summary>
+        ''' First word of the server's notices about another player's doing ("FROM name ...").
+        ''' </summary>
+        Friend Const KeyMessagewordFrom As String = "FROM"
+
 #Region "Methods"
         Friend MustOverride Function Validate(ByVal inMessageToCheck As String()) As RegularMessage
 

@@ -72,7 +72,7 @@ Namespace Gameplay.Players
         Protected Overrides Sub DoActionIfPlayerDoesntDecideShowMuck()
         End Sub
 
-        Friend Property UsedKi As Ai
+        Friend Property UsedKi As Ai Implements IAiTablePlayer.UsedKi
             Set(ByVal value As Ai)
                 _usedKi = value
             End Set

@@ -60,7 +60,7 @@ Namespace Gameplay.Players
                GetPocket(1)(True) <> -1 Then _usedKi.SetHoleRank = HoleRank()
         End Sub
 
-        Friend Property UsedKi As Ai
+        Friend Property UsedKi As Ai Implements IAiTablePlayer.UsedKi
             Get
                 Return _usedKi
             End Get

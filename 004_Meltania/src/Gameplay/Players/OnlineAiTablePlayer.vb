@@ -87,7 +87,7 @@ Friend Class OnlineAiTablePlayer
     ''' Ai, that calculate the win dataForOnlinePlayer for the represent user and decides what to do
     ''' </summary>
     ''' <remarks>This is just a pointer to the ai (the memory is hold by the local user)</remarks>
-    Friend Property UsedKi As Ais.Ai
+    Friend Property UsedKi As Ais.Ai Implements IAiTablePlayer.UsedKi
         Get
             Return _usedKi
         End Get

@@ -577,5 +577,318 @@ Namespace My.Resources
                 Return CType(obj,System.Drawing.Bitmap)
             End Get
         End Property
+        
+        Friend ReadOnly Property greencard() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("greencard", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property Dealerbutton() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("Dealerbutton", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property DealerbuttonGold() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("DealerbuttonGold", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property DealerbuttonLime() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("DealerbuttonLime", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property DealerbuttonRed() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("DealerbuttonRed", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property gold() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("gold", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property limegreen() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("limegreen", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property gray() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("gray", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property Colors() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("Colors", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property wood() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("wood", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property showdowns() As String
+            Get
+                Return ResourceManager.GetString("showdowns", resourceCulture)
+            End Get
+        End Property
+        
+        ' Language strings read unqualified through Imports Meltania.My.Resources.
+        Friend ReadOnly Property errErrorInOnlineMessage() As String
+            Get
+                Return Sprache.errErrorInOnlineMessage
+            End Get
+        End Property
+        Friend ReadOnly Property errIntDecAlreadySet() As String
+            Get
+                Return Sprache.errIntDecAlreadySet
+            End Get
+        End Property
+        Friend ReadOnly Property errInvalidAi() As String
+            Get
+                Return Sprache.errInvalidAi
+            End Get
+        End Property
+        Friend ReadOnly Property errPortNumber() As String
+            Get
+                Return Sprache.errPortNumber
+            End Get
+        End Property
+        Friend ReadOnly Property errTimeout() As String
+            Get
+                Return Sprache.errTimeout
+            End Get
+        End Property
+        Friend ReadOnly Property initialBigBB() As String
+            Get
+                Return Sprache.initialBigBB
+            End Get
+        End Property
+        Friend ReadOnly Property initialBigSB() As String
+            Get
+                Return Sprache.initialBigSB
+            End Get
+        End Property
+        Friend ReadOnly Property initialSmallBB() As String
+            Get
+                Return Sprache.initialSmallBB
+            End Get
+        End Property
+        Friend ReadOnly Property initialSmallSB() As String
+            Get
+                Return Sprache.initialSmallSB
+            End Get
+        End Property
+        Friend ReadOnly Property initialStack() As String
+            Get
+                Return Sprache.initialStack
+            End Get
+        End Property
+        Friend ReadOnly Property strAddedToGame() As String
+            Get
+                Return Sprache.strAddedToGame
+            End Get
+        End Property
+        Friend ReadOnly Property strAiFilter() As String
+            Get
+                Return Sprache.strAiFilter
+            End Get
+        End Property
+        Friend ReadOnly Property strAlreadyChangingAIs() As String
+            Get
+                Return Sprache.strAlreadyChangingAIs
+            End Get
+        End Property
+        Friend ReadOnly Property strBBErrorBiggerThanZero() As String
+            Get
+                Return Sprache.strBBErrorBiggerThanZero
+            End Get
+        End Property
+        Friend ReadOnly Property strBBErrorHigher() As String
+            Get
+                Return Sprache.strBBErrorHigher
+            End Get
+        End Property
+        Friend ReadOnly Property strBBErrorLowerThanSB() As String
+            Get
+                Return Sprache.strBBErrorLowerThanSB
+            End Get
+        End Property
+        Friend ReadOnly Property strBigBlind() As String
+            Get
+                Return Sprache.strBigBlind
+            End Get
+        End Property
+        Friend ReadOnly Property strConnecting() As String
+            Get
+                Return Sprache.strConnecting
+            End Get
+        End Property
+        Friend ReadOnly Property strConnectionEstablished() As String
+            Get
+                Return Sprache.strConnectionEstablished
+            End Get
+        End Property
+        Friend ReadOnly Property strConnectionNotEstablished() As String
+            Get
+                Return Sprache.strConnectionNotEstablished
+            End Get
+        End Property
+        Friend ReadOnly Property strErrorAddSomeBBs() As String
+            Get
+                Return Sprache.strErrorAddSomeBBs
+            End Get
+        End Property
+        Friend ReadOnly Property strErrorAddSomeSBs() As String
+            Get
+                Return Sprache.strErrorAddSomeSBs
+            End Get
+        End Property
+        Friend ReadOnly Property strErrorBBBiggerThanSB() As String
+            Get
+                Return Sprache.strErrorBBBiggerThanSB
+            End Get
+        End Property
+        Friend ReadOnly Property strFile() As String
+            Get
+                Return Sprache.strFile
+            End Get
+        End Property
+        Friend ReadOnly Property strFirstBigBlind() As String
+            Get
+                Return Sprache.strFirstBigBlind
+            End Get
+        End Property
+        Friend ReadOnly Property strFirstSmallBlind() As String
+            Get
+                Return Sprache.strFirstSmallBlind
+            End Get
+        End Property
+        Friend ReadOnly Property strFollowingBigBlind() As String
+            Get
+                Return Sprache.strFollowingBigBlind
+            End Get
+        End Property
+        Friend ReadOnly Property strFollowingSmallBlind() As String
+            Get
+                Return Sprache.strFollowingSmallBlind
+            End Get
+        End Property
+        Friend ReadOnly Property strInvalidIPAddress() As String
+            Get
+                Return Sprache.strInvalidIPAddress
+            End Get
+        End Property
+        Friend ReadOnly Property strInvalidInteger() As String
+            Get
+                Return Sprache.strInvalidInteger
+            End Get
+        End Property
+        Friend ReadOnly Property strNameOfAi() As String
+            Get
+                Return Sprache.strNameOfAi
+            End Get
+        End Property
+        Friend ReadOnly Property strNameOfPlayerError() As String
+            Get
+                Return Sprache.strNameOfPlayerError
+            End Get
+        End Property
+        Friend ReadOnly Property strNameOfPlayerErrorInvalidChars() As String
+            Get
+                Return Sprache.strNameOfPlayerErrorInvalidChars
+            End Get
+        End Property
+        Friend ReadOnly Property strNamespaceAi() As String
+            Get
+                Return Sprache.strNamespaceAi
+            End Get
+        End Property
+        Friend ReadOnly Property strNumberHigher() As String
+            Get
+                Return Sprache.strNumberHigher
+            End Get
+        End Property
+        Friend ReadOnly Property strNumberOfAi() As String
+            Get
+                Return Sprache.strNumberOfAi
+            End Get
+        End Property
+        Friend ReadOnly Property strOpenSettings() As String
+            Get
+                Return Sprache.strOpenSettings
+            End Get
+        End Property
+        Friend ReadOnly Property strRaiseKITip() As String
+            Get
+                Return Sprache.strRaiseKITip
+            End Get
+        End Property
+        Friend ReadOnly Property strRemovedFromGame() As String
+            Get
+                Return Sprache.strRemovedFromGame
+            End Get
+        End Property
+        Friend ReadOnly Property strSBErrorBiggerThanZero() As String
+            Get
+                Return Sprache.strSBErrorBiggerThanZero
+            End Get
+        End Property
+        Friend ReadOnly Property strSBErrorHigher() As String
+            Get
+                Return Sprache.strSBErrorHigher
+            End Get
+        End Property
+        Friend ReadOnly Property strServerResponds() As String
+            Get
+                Return Sprache.strServerResponds
+            End Get
+        End Property
+        Friend ReadOnly Property strSmallBlind() As String
+            Get
+                Return Sprache.strSmallBlind
+            End Get
+        End Property
+        Friend ReadOnly Property strStackOfPlayerErrorHigher() As String
+            Get
+                Return Sprache.strStackOfPlayerErrorHigher
+            End Get
+        End Property
+        Friend ReadOnly Property strStartCashGame() As String
+            Get
+                Return Sprache.strStartCashGame
+            End Get
+        End Property
+        Friend ReadOnly Property strStartTourney() As String
+            Get
+                Return Sprache.strStartTourney
+            End Get
+        End Property
+        Friend ReadOnly Property strWaitingForGameToStart() As String
+            Get
+                Return Sprache.strWaitingForGameToStart
+            End Get
+        End Property
     End Module
 End Namespace

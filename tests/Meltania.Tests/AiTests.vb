@@ -1,0 +1,164 @@
+Imports System.Reflection
+Imports Meltania.Common
+Imports Meltania.Enums
+Imports Meltania.Gameplay
+Imports Meltania.Gameplay.Ais
+Imports Meltania.Gameplay.Decisions
+Imports Meltania.Gameplay.Players
+
+''' <summary>
+''' The ai plug-ins in the AIs folder, and the hand reading of their base class.
+''' </summary>
+Public Class AiTests
+
+    ''' <summary>
+    ''' An ai that opens the protected hand-reading helpers to the tests.
+    ''' </summary>
+    Private Class ReadingAi
+        Inherits Ai
+
+        Public Overrides ReadOnly Property Name As String
+            Get
+                Return "ReadingAi"
+            End Get
+        End Property
+
+        Public Overrides Sub HandHasEnded(inPlayerWithThisKi As TablePlayer)
+        End Sub
+
+        Protected Overrides Function MakePreflopDecision() As Decision
+            Return Nothing
+        End Function
+
+        Protected Overrides Function MakeFlopDecision() As Decision
+            Return Nothing
+        End Function
+
+        Protected Overrides Function MakeTurnDecision() As Decision
+            Return Nothing
+        End Function
+
+        Protected Overrides Function MakeRiverDecision() As Decision
+            Return Nothing
+        End Function
+
+        Friend Function ReadPair() As Integer
+            Return HasPair()
+        End Function
+
+        Friend Function ReadPairCheck() As OnePairCheckResult
+            Return DoPairCheck()
+        End Function
+
+        Friend Function ReadTwoPairs() As TwoPairsCheckResult
+            Return TwoPairsCheck()
+        End Function
+
+        Friend Function ReadStraightDraw() As StraightDrawCheckResult
+            Return DoStraightDrawCheck()
+        End Function
+
+        Friend Function ReadFlushDraw() As FlushDrawCheckResult
+            Return DoFlushDrawCheck()
+        End Function
+
+        Friend Function ReadMostBridgeColor() As Integer
+            Return NrMostBridgeColor()
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' An ai holding inPockets ("7H 7D") with inBridge ("KS 9C 2D") on the bridge.
+    ''' </summary>
+    Private Shared Function AiWith(inPockets As String, inBridge As String) As ReadingAi
+        Dim result As New ReadingAi
+        Dim pockets As String() = inPockets.Split(" "c)
+        result.SetPocketCard(Card.GetCardNrByName(pockets(0)), 0)
+        result.SetPocketCard(Card.GetCardNrByName(pockets(1)), 1)
+        Dim handState As New CurrentHandState(10, 20, New TableCardDeck, Nothing)
+        Dim bridge As String() = inBridge.Split(" "c)
+        For i As Integer = 0 To bridge.Length - 1
+            handState.TableBridge.SetBridgeCard(i, Card.GetCardNrByName(bridge(i)))
+        Next
+        result.SetCurrentHandState = handState
+        Return result
+    End Function
+
+    <Fact>
+    Public Sub PocketPairIsReadWithItsPlaceOnTheBridge()
+        Dim reader As ReadingAi = AiWith("7H 7D", "KS 9C 2D")
+        Assert.Equal(7, reader.ReadPair())
+        ' Below the second bridge card, above the third.
+        Assert.Equal(CInt(KickerSituation.LowThree), reader.ReadPairCheck().WhichPair)
+        Assert.Equal(0, AiWith("AH KD", "KS 9C 2D").ReadPair())
+    End Sub
+
+    <Fact>
+    Public Sub FourFlushBridgeWithoutThatSuitInHand()
+        Dim reader As ReadingAi = AiWith("AS KD", "2H 7H 9H JH")
+        Assert.Equal(CInt(BridgeColorOnTable.VierzahnOpfer), reader.ReadMostBridgeColor())
+        Assert.Equal(-1, reader.ReadFlushDraw().FlushDrawCardsInMyHand)
+    End Sub
+
+    <Fact>
+    Public Sub OpenEndedDrawIsMadeByTwoRanks()
+        Dim draw As StraightDrawCheckResult = AiWith("8H 9D", "7S TC 2D").ReadStraightDraw()
+        Assert.Equal(2, draw.NrCardsThatMakeMeStraight)
+        Assert.Equal(2, draw.StraightDrawInMyHand)
+    End Sub
+
+    <Fact>
+    Public Sub TwoPairsWithOnePairOnTheBridge()
+        Dim twoPairs As TwoPairsCheckResult = AiWith("AH KD", "AS 7C 7D").ReadTwoPairs()
+        Assert.Equal(1, twoPairs.NrPairsOnBridge)
+        Assert.Equal(CInt(TwoPairsSituation.LeastKickerOnBridge), twoPairs.AdditionalInfo)
+    End Sub
+
+    <Fact>
+    Public Sub AiManagerFindsTheThreePlugIns()
+        Dim manager As New AiManager()
+        Assert.Equal({"AiExpertOne", "AiExpertThree", "AiExpertTwo"}, manager.AIs.Select(Function(a) a.Name).OrderBy(Function(n) n))
+    End Sub
+
+    <Theory>
+    <InlineData("AiExpertOne")>
+    <InlineData("AiExpertTwo")>
+    <InlineData("AiExpertThree")>
+    Public Sub PlugInDecidesAtEveryStage(inName As String)
+        Dim plugIn As Ai = New AiManager().AIs.First(Function(a) a.Name = inName)
+        Using table As New OfflineTableLogic(10, 20, 1000, "Hero", New GameType(CashOrTounrey.Cashgame, Nothing, Nothing, Nothing, Nothing, 0, 0, NetworkType.Offline, False), plugIn)
+            ' The hero seat plays the plug-in, and so does every other seat.
+            For Each seat As TablePlayer In table.TablePlayersManager.Players
+                If seat.SeatNumber > 0 Then DirectCast(seat, OfflineAiTablePlayer).UsedKi = table.AiManager.GetAiFromFileName(plugIn.FileLocation)
+            Next
+            RunTableStep(table, "InitGame")
+            RunTableStep(table, "StartTheNextStage")
+            For Each stage As StageOfHand In {StageOfHand.Preflop, StageOfHand.Flop, StageOfHand.Turn, StageOfHand.River}
+                Assert.Equal(stage, table.CurrentHandState.GetHandStage)
+                Dim current As OfflineAiTablePlayer = DirectCast(table.CurrentHandState.GetCurrentPlayer, OfflineAiTablePlayer)
+                Dim decision As Decision = current.UsedKi.MakeDecision({50, 5, 45}, current.CalcMyHandValue)
+                Assert.Same(current, decision.ConcernedPlayer)
+                Assert.Equal(inName, decision.KIthatDecided.Name)
+                ' Everybody checks or calls, so the table goes on to the next stage.
+                Dim nextPlayer As TablePlayer = current
+                Do
+                    nextPlayer.DoDecisionReady(If(nextPlayer.GetOwesPotts = 0, DirectCast(New DecisionCheck(Nothing, nextPlayer), Decision), New DecisionCall(Nothing, nextPlayer)))
+                    nextPlayer = nextPlayer.DoTheDecision
+                Loop While nextPlayer IsNot Nothing
+                If stage <> StageOfHand.River Then
+                    RunTableStep(table, "EndStage")
+                    RunTableStep(table, "StartTheNextStage")
+                End If
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Runs one step of the table's own game loop (what its worker thread would do).
+    ''' </summary>
+    Private Shared Sub RunTableStep(inTable As TableLogic, inStep As String)
+        Dim stepMethod As MethodInfo = GetType(OfflineTableLogic).GetMethod(inStep, BindingFlags.Instance Or BindingFlags.NonPublic)
+        If stepMethod Is Nothing Then stepMethod = GetType(TableLogic).GetMethod(inStep, BindingFlags.Instance Or BindingFlags.NonPublic)
+        stepMethod.Invoke(inTable, Nothing)
+    End Sub
+End Class

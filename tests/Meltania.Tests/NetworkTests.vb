@@ -1,0 +1,211 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Threading
+Imports System.Threading.Tasks
+Imports Meltania.Common
+Imports Meltania.Enums
+Imports Meltania.Exceptions
+Imports Meltania.Gameplay
+Imports Meltania.Gameplay.Decisions
+Imports Meltania.Gameplay.Forms
+Imports Meltania.Gameplay.OnlineMessages
+Imports Meltania.Gameplay.Players
+
+''' <summary>
+''' Network play: the IPP 2.0 texts, the join dialog's handshake with a server on loopback, a dealt
+''' hand and chat lines in both directions.
+''' </summary>
+Public Class NetworkTests
+
+    Private Shared ReadOnly Protocol As IPokerProtocol = New Ipp20()
+
+    ''' <summary>Splits a text as the receiver does and validates it against the expected message.</summary>
+    Private Shared Function ParseBack(Of T As RegularMessage)(inText As String, inExpected As T) As T
+        Dim words As String() = Protocol.PrepareMessage(inText).GetSplittedRegularMessage()
+        Assert.NotNull(words)
+        Return DirectCast(Protocol.ValidateRegularMessage(words, inExpected), T)
+    End Function
+
+    Private Shared Function Seat(inName As String, Optional inSenderAndReceiver As SenderAndReceiver = Nothing) As ServerRemoteTablePlayer
+        Return New ServerRemoteTablePlayer(New ConnectedPlayer(inName, inSenderAndReceiver, 1000, Nothing), 0, Nothing)
+    End Function
+
+    Private Shared Function Names(inCards As Card()) As String
+        Return String.Join(" ", inCards.Select(Function(c) c.Name))
+    End Function
+
+    ''' <summary>Records what an intermediate request asks the table logic to do.</summary>
+    Private Class ChatCatcher
+        Implements IOnlineTableLogic
+        Friend ReadOnly Lines As New System.Collections.Concurrent.BlockingCollection(Of String)
+        Friend Sub AddChatMessageAndSpreadToOthers(chatMessageText As String, inConcernedPlayer As OnlineTablePlayer) Implements IOnlineTableLogic.AddChatMessageAndSpreadToOthers
+            Lines.Add(chatMessageText)
+        End Sub
+        Friend Sub MarkPlayerAsOffline(inNameOfPlayer As String) Implements IOnlineTableLogic.MarkPlayerAsOffline
+            Lines.Add("offline " & inNameOfPlayer)
+        End Sub
+        Friend Sub SendChatMessage(inMessage As String) Implements IOnlineTableLogic.SendChatMessage
+        End Sub
+        Friend Sub SendPlainMessage(inMessage As String) Implements IOnlineTableLogic.SendPlainMessage
+        End Sub
+        Friend Sub DealWithInvalidMessage(receivedText As String, inConcernedPlayer As OnlineTablePlayer) Implements IOnlineTableLogic.DealWithInvalidMessage
+            Lines.Add("invalid " & receivedText)
+        End Sub
+        Friend ReadOnly Property GetHeroOnlinePlayer As OnlineTablePlayer Implements IOnlineTableLogic.GetHeroOnlinePlayer
+    End Class
+
+    <Fact>
+    Public Sub EveryMessageIpp20MakesIsParsedBack()
+        Dim alice As ServerRemoteTablePlayer = Seat("Alice"), bob As ServerRemoteTablePlayer = Seat("Bob")
+        alice.SetPockets({Card.GetCardNrByName("AH"), Card.GetCardNrByName("KD")})
+        Dim board As New Bridge()
+        For i As Integer = 0 To 4
+            board.SetBridgeCard(i, Card.GetCardNrByName({"2C", "7S", "TD", "JH", "3S"}(i)))
+        Next
+
+        Dim ippMessage = ParseBack(Protocol.MakeHandshakeIppString(), New HandshakeIppMessage)
+        Assert.Equal({"IPP", "2.0", Ipp20.Info}, {ippMessage.UsedProtocol, ippMessage.ProtocolVersion, ippMessage.ProtocolInfo})
+        Dim buyIn = ParseBack(Protocol.MakeHandshakeBuyInString("Alice", "0"), New HandshakeBuyInMessage)
+        Assert.Equal("Alice", buyIn.NameOfPlayer)
+        Assert.Equal("Alice", ParseBack(Protocol.MakeHandshakeWelcomeString(buyIn), New HandshakeWelcome).NameOfPlayer)
+        Dim newGame = ParseBack(Protocol.MakeInfomessageNewgameString(5, 10, 6), New NewGameMessage)
+        Assert.Equal({5, 10, 6}, {newGame.Smallblind, newGame.Bigblind, newGame.NumberOfPlayers})
+        Dim playerInfo = ParseBack(Protocol.MakeInfomessagePlayerString(New ConnectedPlayer("Bob", Nothing, 0, Nothing), 1500), New PlayerInfoMessage)
+        Assert.Equal(("Bob", 1500), (playerInfo.NameOfPlayer, playerInfo.BuyIn))
+        Assert.Equal("Alice", ParseBack(Protocol.MakeInfomessageButtonString(alice), New ButtonMessage).ButtonPlayer)
+        Assert.Equal("AH KD", Names(ParseBack(Protocol.MakeInfomessageDealString(alice), New DealMessage).ReceivedCards))
+        Assert.Equal("2C 7S TD", Names(ParseBack(Protocol.MakeFlopString(board), New FlopMessage).GetReceivedCards()))
+        Assert.Equal("JH", ParseBack(Protocol.MakeTurnString(board), New TurnMessage).ReceivedCard.Name)
+        Assert.Equal("3S", ParseBack(Protocol.MakeRiverString(board), New RiverMessage).ReceivedCard.Name)
+        Dim winner = ParseBack(Protocol.MakeEndOfHandmessageWinnerString(alice, 120), New WinnerMessage)
+        Assert.Equal(("Alice", 120), (winner.WinnerPlayer, winner.WinAmount))
+        Assert.Equal({"Alice", "Bob"}, ParseBack(Protocol.MakeEndOfHandmessageBustedString(New List(Of TablePlayer) From {alice, bob}), New BustedMessage).NamesOfBustedPlayers.ToArray())
+        Assert.Empty(ParseBack(Protocol.MakeEndOfHandmessageBustedString(New List(Of TablePlayer)), New BustedMessage).NamesOfBustedPlayers)
+        Dim gameOver = ParseBack(Protocol.MakeEndOfHandmessageGameOverString(alice), New GameOverMessage)
+        Assert.Equal(("Alice", 1000), (gameOver.WinningPlayer, gameOver.AmountOfWinner))
+
+        ' Betting, showdown and the FROM notices about other players.
+        Assert.Equal(20, ParseBack(Protocol.MakeBetmessageActionQuOwingString(20), New ActionQuestionMessage).OweAmount)
+        Assert.Equal(40, DirectCast(ParseBack(Protocol.MakeBetAnswerActionQuOwingOpenString(40), New ActionAnswerMessage).Decision, DecisionRaise).RaiseValue)
+        Assert.IsType(Of DecisionCall)(ParseBack(Protocol.MakeBetAnswerActionQuOwingTapoutString(alice), New ActionAnswerMessage).Decision)
+        Dim fromBlind = ParseBack(Protocol.MakeInfomessageFromBlindString(alice, 5), New BlindInfoFromMessage)
+        Assert.Equal(("Alice", 5), (fromBlind.BlindPlayerFromOtherPlayer, fromBlind.BlindAmountFromOtherPlayer))
+        Dim fromAction = ParseBack(Protocol.MakeInfomessageFromDecisionString(alice, "RAISE 50"), New ActionInfoFromMessage)
+        Assert.Equal(("Alice", 50), (fromAction.FromPlayer, DirectCast(fromAction.Decision, DecisionRaise).RaiseValue))
+        ParseBack(Protocol.MakeShowdownmessageShowQuString(), New ShowQuestionMessage)
+        ParseBack(Protocol.MakeShowdownmessageBeatQuString(), New BeatQuestionMessage)
+        Assert.Equal("AH KD", Names(ParseBack(Protocol.MakeShowdownmessageShowString(alice), New ShowAnswerMessage).GetShownCards()))
+        Assert.Equal("AH KD", Names(ParseBack(Protocol.MakeShowdownmessageBeatYesString(alice), New BeatAnswerMessage).GetShownCards()))
+        ParseBack(Protocol.MakeShowdownmessageBeatNoString(), New BeatAnswerMessage)
+        Assert.Equal("AH KD", Names(ParseBack(Protocol.MakeInfomessageFromShowMuckString(alice, alice.GetPockets()), New ShowInfoFromMessage).GetReceivedShownCardsFromOtherPlayer()))
+        Assert.Null(ParseBack(Protocol.MakeInfomessageFromShowMuckString(alice, Nothing), New BeatInfoFromMessage).GetReceivedShownCardsFromOtherPlayer())
+
+        ' The intermediate requests and their answers are typed on arrival.
+        Dim catcher As New ChatCatcher
+        Protocol.PrepareMessage(Protocol.MakeChatMessageString("good luck all")).IntermediateRequestMessage.Execute(catcher, Nothing)
+        Protocol.PrepareMessage(Protocol.MakeChatFromMessageString(bob, "thanks")).IntermediateRequestMessage.Execute(catcher, Nothing)
+        Protocol.PrepareMessage(Protocol.MakeMiscPlayerTimedoutString(bob)).IntermediateRequestMessage.Execute(catcher, Nothing)
+        Protocol.PrepareMessage(Protocol.MakeKickedOutString("Bob", "flooding")).IntermediateRequestMessage.Execute(catcher, Nothing)
+        Assert.Equal({"good luck all", "Bob: thanks", "offline Bob", "offline Bob"}, catcher.Lines.ToArray())
+        Dim chatOk As IntermediateAnswer = Protocol.PrepareMessage(ChatOkMessage.Name).IntermediateAnswerMessage
+        Assert.True(Protocol.ValidateIntermediateMessage(chatOk, New ChatOkMessage))
+        Assert.False(Protocol.ValidateIntermediateMessage(New IntermediateNoAnswerGiven, New ChatOkMessage))
+    End Sub
+
+    <Fact>
+    Public Sub MalformedMessagesAreRefused()
+        Assert.Throws(Of InvalidRemoteAnswerException)(Sub() ParseBack("FLOP AH KD", New FlopMessage))
+        Assert.Throws(Of InvalidRemoteAnswerException)(Sub() ParseBack("DEAL AH XX", New DealMessage))
+        Assert.Throws(Of InvalidRemoteAnswerException)(Sub() ParseBack("BUSTED 2 Alice", New BustedMessage))
+        Assert.Throws(Of InvalidRemoteAnswerException)(Sub() ParseBack("NEWGAME OMAHA 5 10 6", New NewGameMessage))
+        Assert.Throws(Of InvalidRemoteAnswerException)(Sub() ParseBack("TURN JH", New RiverMessage))
+        Assert.Throws(Of DifferentVersionException)(Sub() ParseBack("IPP 1.0 Other", New HandshakeIppMessage))
+        Assert.IsType(Of InvalidMessage)(Protocol.PrepareMessage("OK NONSENSE").IntermediateRequestMessage)
+    End Sub
+
+    <Fact>
+    Public Sub JoinDialogDoesTheHandshakeAndGetsAHandDealt()
+        Using listener As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+            listener.Bind(New IPEndPoint(IPAddress.Loopback, 0))
+            listener.Listen(1)
+            ' The server side makes the calls FormServerWaits and FormChoosePreSettingsNetwork make.
+            Dim server As Task(Of ServerRemoteTablePlayer) = Task.Run(
+                Function()
+                    Dim link As New SenderAndReceiver(listener.Accept(), New Ipp20)
+                    link.SendHandshakeIppMessage()
+                    Dim buyIn As HandshakeBuyInMessage = link.ReceiveHandshakeBuyInMessage()
+                    link.SendHandshakeWelcomeMessage(buyIn)
+                    link.ReceiveAckOkMessage()
+                    Dim guest As New ConnectedPlayer(buyIn.NameOfPlayer, link, 1000, Nothing)
+                    guest.SendReceiveNewgameMessage(5, 10, 2)
+                    guest.SendReceiveInfoMessage(New ConnectedPlayer("Host", Nothing, 1000, Nothing), 1000)
+                    guest.SendReceiveInfoMessage(guest, 1000)
+                    Assert.False(guest.OfflineState)
+                    Return New ServerRemoteTablePlayer(guest, 1, Nothing)
+                End Function)
+
+            Using join As New FormJoinGame
+                join.Show()
+                Assert.Equal("127.0.0.1", join.Controls.Find("TxtIPAdress", True)(0).Text)
+                join.Controls.Find("TxtPort", True)(0).Text = CStr(DirectCast(listener.LocalEndPoint, IPEndPoint).Port)
+                join.Controls.Find("TxtNameOfPlayer", True)(0).Text = "Guest"
+                DirectCast(join.Controls.Find("BtnConnect", True)(0), Button).PerformClick()
+                Dim until As Date = Date.Now.AddSeconds(20)
+                Do While join.DialogResult <> DialogResult.OK AndAlso Date.Now < until
+                    Application.DoEvents()
+                    Thread.Sleep(10)
+                Loop
+                Assert.Equal(DialogResult.OK, join.DialogResult)
+                Dim joined As IFormJoinGame = join
+                Assert.Equal({"Guest", "Host"}, joined.GetConnectedPlayers().Select(Function(p) p.Name).ToArray())
+                Assert.Equal((5, 10), (joined.ReceivedSb, joined.ReceivedBb))
+
+                ' The server deals the guest two cards from its deck and waits for the OK.
+                Dim guestSeat As ServerRemoteTablePlayer = server.Result
+                Dim deck As New CardDeck()
+                guestSeat.SetPockets({deck.DealRandomFreeCard(), deck.DealRandomFreeCard()})
+                Dim deal As Task = Task.Run(Sub() Call New SpreadRegularInformation(guestSeat, New AckOkMessage,
+                    Protocol.MakeInfomessageDealString(guestSeat)).SpreadMe())
+                Dim client As SenderAndReceiver = joined.GetConnectedPlayers()(0).SenderAndReceiver
+                Assert.Equal(Names(guestSeat.GetPockets()), Names(client.ReceiveDealMessage().ReceivedCards))
+                client.SendOkMessage()
+                Assert.True(deal.Wait(10000))
+                client.ShutMeDown(ShutDownReason.ManualStopException)
+                guestSeat.SenderAndReceiver.ShutMeDown(ShutDownReason.ManualStopException)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChatLinesReachTheOtherSide()
+        Using listener As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+            listener.Bind(New IPEndPoint(IPAddress.Loopback, 0))
+            listener.Listen(1)
+            Dim clientSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+            clientSocket.Connect(listener.LocalEndPoint)
+            ' Built off the test thread, so their receive loops do not wait for a message pump.
+            Dim server As SenderAndReceiver = Task.Run(Function() New SenderAndReceiver(listener.Accept(), New Ipp20)).Result
+            Dim client As SenderAndReceiver = Task.Run(Function() New SenderAndReceiver(clientSocket, New Ipp20)).Result
+            Dim serverSide As New ChatCatcher, clientSide As New ChatCatcher
+            AddHandler server.IntermediateReceived, Sub(sender, e) e.IntermediateRequestMessage.Execute(serverSide, Nothing)
+            AddHandler client.IntermediateReceived, Sub(sender, e) e.IntermediateRequestMessage.Execute(clientSide, Nothing)
+
+            ' Client to server: CHAT, answered with OK CHAT.
+            client.SendChatMessage("good luck all")
+            client.ReceiveChatOkMessage()
+            Dim line As String = Nothing
+            Assert.True(serverSide.Lines.TryTake(line, 5000))
+            Assert.Equal("good luck all", line)
+
+            ' Server to client: FROM name CHAT, spread as the server spreads it to every client.
+            Call New SpreadIntermediateInformation(Seat("Guest", server), New ChatOkMessage,
+                Protocol.MakeChatFromMessageString(Seat("Host"), "thanks, you too"), False).SpreadMe()
+            Assert.True(clientSide.Lines.TryTake(line, 5000))
+            Assert.Equal("Host: thanks, you too", line)
+
+            client.ShutMeDown(ShutDownReason.ManualStopException)
+            server.ShutMeDown(ShutDownReason.ManualStopException)
+        End Using
+    End Sub
+
+End Class
