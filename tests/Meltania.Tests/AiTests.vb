@@ -126,7 +126,8 @@ Public Class AiTests
     <InlineData("AiExpertThree")>
     Public Sub PlugInDecidesAtEveryStage(inName As String)
         Dim plugIn As Ai = New AiManager().AIs.First(Function(a) a.Name = inName)
-        Using table As New OfflineTableLogic(10, 20, 1000, "Hero", New GameType(CashOrTounrey.Cashgame, Nothing, Nothing, Nothing, Nothing, 0, 0, NetworkType.Offline, False), plugIn)
+        ' The welcome window sets up what a table needs (languages, the native hand evaluator).
+        Using welcome As New FormWelcome, table As New OfflineTableLogic(10, 20, 1000, "Hero", New GameType(CashOrTounrey.Cashgame, Nothing, Nothing, Nothing, Nothing, 0, 0, NetworkType.Offline, False), plugIn)
             ' The hero seat plays the plug-in, and so does every other seat.
             For Each seat As TablePlayer In table.TablePlayersManager.Players
                 If seat.SeatNumber > 0 Then DirectCast(seat, OfflineAiTablePlayer).UsedKi = table.AiManager.GetAiFromFileName(plugIn.FileLocation)

@@ -108,6 +108,8 @@ Partial Class FormEvaluator
         Else
             tmpOtherLang = "de"
         End If
+        ' Mono keeps items in this menu when the save and delete dialogs add them to their own.
+        inCreateUnderWhatItem.DropDownItems.Clear()
 
         ' The validation handler only ever sets this flag, so it must be cleared before each new
         ' validation pass.

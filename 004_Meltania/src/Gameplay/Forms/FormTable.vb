@@ -61,6 +61,11 @@ Partial Class FormTable
         CreateControls()
         ' Add any initialization after the InitializeComponent() call.
         UpdatePotDetailsMenu(Me, New IntegerEventArgs(0))
+        ' Under Mono a container hidden before the window exists never shows its children later, so the
+        ' hero's controls start visible and are hidden once the table is on screen.
+        AddHandler Shown, Sub() SetMyVisibleTableLayoutPanelButtons(False)
+        AddHandler Shown, Sub() SetMyVisibleRaiseControls(False)
+        AddHandler Shown, Sub() SetMyVisibleTableLayoutPanelDetailBox(False)
 
     End Sub
 #End Region
@@ -1030,6 +1035,7 @@ Partial Class FormTable
 
         With _grdPotBotsTips
             ' die Cell einfügen
+            .AllowUserToAddRows = False
             .Columns.Add("tip", String.Empty)
             ' The button column is added second, so its index is 1;
             ' GrdPotBotsTips_CellContentClick depends on that index.
