@@ -132,6 +132,8 @@ Public Class AiTests
             For Each seat As TablePlayer In table.TablePlayersManager.Players
                 If seat.SeatNumber > 0 Then DirectCast(seat, OfflineAiTablePlayer).UsedKi = table.AiManager.GetAiFromFileName(plugIn.FileLocation)
             Next
+            ' Six seats: the plug-ins' tables do not know ten players still in on the turn.
+            table.DeactivateDoesNotPlayAtBegin(6)
             RunTableStep(table, "InitGame")
             RunTableStep(table, "StartTheNextStage")
             For Each stage As StageOfHand In {StageOfHand.Preflop, StageOfHand.Flop, StageOfHand.Turn, StageOfHand.River}

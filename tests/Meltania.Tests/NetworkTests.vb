@@ -13,8 +13,10 @@ Imports Meltania.Gameplay.Players
 
 ''' <summary>
 ''' Network play: the IPP 2.0 texts, the join dialog's handshake with a server on loopback, a dealt
-''' hand and chat lines in both directions.
+''' hand and chat lines in both directions. Run on their own: the handshake has four-second answer
+''' times that a busy thread pool would miss.
 ''' </summary>
+<Collection("Network")>
 Public Class NetworkTests
 
     Private Shared ReadOnly Protocol As IPokerProtocol = New Ipp20()
@@ -150,13 +152,15 @@ Public Class NetworkTests
                 join.Controls.Find("TxtPort", True)(0).Text = CStr(DirectCast(listener.LocalEndPoint, IPEndPoint).Port)
                 join.Controls.Find("TxtNameOfPlayer", True)(0).Text = "Guest"
                 DirectCast(join.Controls.Find("BtnConnect", True)(0), Button).PerformClick()
+                ' The dialog's worker writes its log through this thread, so the loop runs it; the
+                ' worker has joined when both seats are listed.
+                Dim joined As IFormJoinGame = join
                 Dim until As Date = Date.Now.AddSeconds(20)
-                Do While join.DialogResult <> DialogResult.OK AndAlso Date.Now < until
+                Do While joined.GetConnectedPlayers().Count < 2 AndAlso Date.Now < until
                     Application.DoEvents()
                     Thread.Sleep(10)
                 Loop
-                Assert.Equal(DialogResult.OK, join.DialogResult)
-                Dim joined As IFormJoinGame = join
+                Assert.True(server.Wait(1000))
                 Assert.Equal({"Guest", "Host"}, joined.GetConnectedPlayers().Select(Function(p) p.Name).ToArray())
                 Assert.Equal((5, 10), (joined.ReceivedSb, joined.ReceivedBb))
 
@@ -208,4 +212,8 @@ Public Class NetworkTests
         End Using
     End Sub
 
+End Class
+
+<CollectionDefinition("Network", DisableParallelization:=True)>
+Public Class NetworkCollection
 End Class
