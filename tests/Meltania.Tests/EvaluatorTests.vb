@@ -24,6 +24,7 @@ Public Class EvaluatorTests
     Private ReadOnly _oldConfigHome As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
     Private ReadOnly _oldDirectory As String = Environment.CurrentDirectory
     Private ReadOnly _oldContext As SynchronizationContext = SynchronizationContext.Current
+    Private Shared ReadOnly Posted As New Concurrent.ConcurrentQueue(Of Action)
     Private ReadOnly _oldCulture As CultureInfo = Thread.CurrentThread.CurrentCulture
     Private ReadOnly _oldUICulture As CultureInfo = Thread.CurrentThread.CurrentUICulture
     ''' <summary>Cards the card dialog picks next, e.g. "AH".</summary>
@@ -39,8 +40,9 @@ Public Class EvaluatorTests
         Directory.CreateDirectory(_appData)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", _appData)
         Environment.CurrentDirectory = Path.GetDirectoryName(GetType(FormEvaluator).Assembly.Location)
-        ' Completed calculations report through the thread's context, pumped by DoEvents below.
-        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        ' The calculation's workers report through this thread's context. Mono's forms context
+        ' posts to the thread that used it first, maybe another test's, so the test runs them.
+        SynchronizationContext.SetSynchronizationContext(New QueueContext)
         ' What FormWelcome sets up: English and the native calc library.
         Thread.CurrentThread.CurrentCulture = New CultureInfo("en")
         Thread.CurrentThread.CurrentUICulture = New CultureInfo("en")
@@ -210,6 +212,10 @@ Public Class EvaluatorTests
         Dim enumeration As Button = Find(Of Button)(inEvaluator, "BtnEnumeration")
         Do Until enumeration.Enabled
             Assert.True((Date.Now - start).TotalSeconds < 120, "calculation did not finish")
+            Dim report As Action = Nothing
+            While Posted.TryDequeue(report)
+                report()
+            End While
             Application.DoEvents()
             Thread.Sleep(10)
         Loop
@@ -263,6 +269,19 @@ Public Class EvaluatorTests
         question.DialogResult = DialogResult.Yes
         Return True
     End Function
+
+    ''' <summary>Keeps what is posted to it for WaitForResults to run on the test thread.</summary>
+    Private NotInheritable Class QueueContext
+        Inherits SynchronizationContext
+
+        Public Overrides Sub Post(d As SendOrPostCallback, state As Object)
+            Posted.Enqueue(Sub() d(state))
+        End Sub
+
+        Public Overrides Function CreateCopy() As SynchronizationContext
+            Return Me
+        End Function
+    End Class
 
 #End Region
 

@@ -29,13 +29,14 @@ Public Class TableToolsTests
     End Sub
 
     ''' <summary>
-    ''' Runs inAction on the first visible form of type T, from the modal loop that shows it.
+    ''' Runs inAction on the first visible form of type T (and named inTypeName, if given), from
+    ''' the modal loop that shows it.
     ''' </summary>
-    Private Shared Sub WhenShown(Of T As Form)(inAction As Action(Of T))
+    Private Shared Sub WhenShown(Of T As Form)(inAction As Action(Of T), Optional inTypeName As String = Nothing)
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick,
             Sub()
-                Dim shown As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                Dim shown As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso (inTypeName Is Nothing OrElse f.GetType().Name = inTypeName))
                 If shown Is Nothing Then Return
                 timer.Dispose()
                 inAction(shown)
@@ -49,10 +50,9 @@ Public Class TableToolsTests
     Private Shared Sub AnswerFileDialog(inFile As String)
         WhenShown(Of Form)(
             Sub(dialog)
-                If dialog.AcceptButton Is Nothing Then Return
                 dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = inFile
                 DirectCast(dialog.AcceptButton, Button).PerformClick()
-            End Sub)
+            End Sub, "DialogForm")
     End Sub
 
     Private Shared Sub ClickMenu(inOptions As Form, inItemName As String)

@@ -16,6 +16,6 @@ Public Enum StateOfPlayer
     InTheGame = 0
     DealerButtonPlayer = 1
     Sittingout = -5
-    Waitingatbigblind = -6
+    Waitingatbigblind = 0
 End Enum
 End Namespace

@@ -162,9 +162,6 @@ Partial Class FormChoosePreSettings
         resources.ApplyResources(Me.TabPageCashgame, "TabPageCashgame")
         Me.TabPageCashgame.BackColor = System.Drawing.SystemColors.Control
         Me.TabPageCashgame.Controls.Add(Me.grpCashgame)
-        Me.MyErrorProvider.SetError(Me.TabPageCashgame, resources.GetString("TabPageCashgame.Error"))
-        Me.MyErrorProvider.SetIconAlignment(Me.TabPageCashgame, CType(resources.GetObject("TabPageCashgame.IconAlignment"), System.Windows.Forms.ErrorIconAlignment))
-        Me.MyErrorProvider.SetIconPadding(Me.TabPageCashgame, CType(resources.GetObject("TabPageCashgame.IconPadding"), Integer))
         Me.TabPageCashgame.Name = "TabPageCashgame"
         Me.ToolTipChoosePreSettings.SetToolTip(Me.TabPageCashgame, resources.GetString("TabPageCashgame.ToolTip"))
         '
@@ -227,9 +224,6 @@ Partial Class FormChoosePreSettings
         Me.TabPageTournament.BackColor = System.Drawing.SystemColors.Control
         Me.TabPageTournament.Controls.Add(Me.TableLayoutPanelInnerTourney)
         Me.TabPageTournament.Controls.Add(Me.grpTournament)
-        Me.MyErrorProvider.SetError(Me.TabPageTournament, resources.GetString("TabPageTournament.Error"))
-        Me.MyErrorProvider.SetIconAlignment(Me.TabPageTournament, CType(resources.GetObject("TabPageTournament.IconAlignment"), System.Windows.Forms.ErrorIconAlignment))
-        Me.MyErrorProvider.SetIconPadding(Me.TabPageTournament, CType(resources.GetObject("TabPageTournament.IconPadding"), Integer))
         Me.TabPageTournament.Name = "TabPageTournament"
         Me.ToolTipChoosePreSettings.SetToolTip(Me.TabPageTournament, resources.GetString("TabPageTournament.ToolTip"))
         '

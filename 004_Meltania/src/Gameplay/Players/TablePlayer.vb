@@ -675,7 +675,7 @@ Namespace Gameplay.Players
             ReinitCards()
             ' Counts at most one preflop raise per hand, in the bucket for the number of players
             ' who started into the hand. ResetMeForNextHand clears the flag.
-            If TableLogic.CurrentHandState.GetHandStage() = StageOfHand.PreDeal AndAlso Not _raisedPreFlopInCurrHand Then
+            If TableLogic.CurrentHandState.GetHandStage() = StageOfHand.Preflop AndAlso Not _raisedPreFlopInCurrHand Then
                 _raisedPreFlopInCurrHand = True
                 IncPreFlopRaises(TableLogic.CurrentHandState.GetStartedIntoHand)
             End If
@@ -713,9 +713,9 @@ Namespace Gameplay.Players
             If Me.Equals(TableLogic.CurrentHandState.GetWhoHasToShow1St) Then TableLogic.CurrentHandState.SetWhoHasToShow1St = Nothing   ' Wenn man foldet setzt man einmalig den how has to show first auf Nothing. Das der zweite gefoldet wird ist auch so wirklich möglich.
             ' A preflop fold counts for the statistics only when there is no earlier move in this
             ' hand, or exactly one move by the small or big blind.
-            If TableLogic.CurrentHandState.GetHandStage = StageOfHand.PreDeal Then
+            If TableLogic.CurrentHandState.GetHandStage = StageOfHand.Preflop Then
                 Dim numberOfPlayersIntoGame As Integer = TableLogic.CurrentHandState.GetStartedIntoHand
-                Dim nrPreDealMoves As Integer = Me.GetNrMovesMatrix(TableLogic.CurrentHandState.GetHandNumber, Nothing)(StageOfHand.PreDeal, StageOfHand.Count)
+                Dim nrPreDealMoves As Integer = Me.GetNrMovesMatrix(TableLogic.CurrentHandState.GetHandNumber, Nothing)(StageOfHand.Preflop, StageOfHand.Count)
                 If nrPreDealMoves = 0 Then
                     IncPreflopFold(numberOfPlayersIntoGame)
                 ElseIf nrPreDealMoves = 1 AndAlso (Me.Equals(TableLogic.CurrentHandState.GetSmallBlindPlayer) Or Me.Equals(TableLogic.CurrentHandState.GetBigBlindPlayer)) Then
