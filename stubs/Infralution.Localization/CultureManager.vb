@@ -1,11 +1,9 @@
 ' Stand-in for the third-party Infralution.Localization CultureManager: only the members the
 ' program's forms call.
-Imports System.Collections.Generic
 Imports System.ComponentModel
 Imports System.Globalization
 Imports System.Resources
 Imports System.Threading
-Imports System.Windows.Forms
 
 ' RootNamespace Infralution.Localization gives the namespace.
 
