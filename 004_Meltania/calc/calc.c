@@ -313,45 +313,6 @@ static void permSkip(int *it, int *inUse, int *manip, int arraySize, uint64_t it
             break;
 }
 
-/* permsLeft times: step, score every player with Kev classes (card indices) */
-static void stepAndScoreKev(int *it, int *inUse, int *manip, int arraySize, int nrPlayer,
-                            uint64_t *winTie, int permsLeft)
-{
-    Perm p;
-    int v[MAXPLAYERS];
-    nrPlayer = clampPlayers(nrPlayer);
-    permInit(&p, it, inUse, manip, arraySize, 0);
-    for (int i = 0; i < permsLeft && nrPlayer > 0; i++) {
-        if (!permStep(&p))
-            break;
-        for (int k = 0; k < nrPlayer; k++)
-            v[k] = evalIndices(it, it[5 + 2 * k], it[6 + 2 * k]);
-        addWinTie(v, nrPlayer, 1, winTie);
-    }
-}
-
-/* permsLeft times: step, score every player through hr (2+2 numbers) */
-static void stepAndScoreTwoPlusTwo(int *it, int *inUse, int *manip, int arraySize, int nrPlayer,
-                                   const int *hr, uint64_t *winTie, int permsLeft)
-{
-    Perm p;
-    int v[MAXPLAYERS];
-    nrPlayer = clampPlayers(nrPlayer);
-    permInit(&p, it, inUse, manip, arraySize, 1);
-    for (int i = 0; i < permsLeft && nrPlayer > 0; i++) {
-        if (!permStep(&p))
-            break;
-        int b = hr[53 + it[0]];
-        b = hr[b + it[1]];
-        b = hr[b + it[2]];
-        b = hr[b + it[3]];
-        b = hr[b + it[4]];
-        for (int k = 0; k < nrPlayer; k++)
-            v[k] = hr[hr[b + it[5 + 2 * k]] + it[6 + 2 * k]];
-        addWinTie(v, nrPlayer, 0, winTie);
-    }
-}
-
 /* ---------- exports ---------- */
 
 EXPORT int calc5(int c1, int c2, int c3, int c4, int c5)
@@ -372,22 +333,28 @@ EXPORT int calc7(int c1, int c2, int c3, int c4, int c5, int c6, int c7)
     return evalCards(c, 7);
 }
 
-/* index 0..20 (row order of comb7) of the first five-card subset with the best class */
-EXPORT int WhichComb7(int c1, int c2, int c3, int c4, int c5, int c6, int c7)
+/* the classes of the 21 five-card subsets of c (comb7 order) into values; returns the row of
+ * the first one with the best class */
+static int evalSubsets(const int *c, int *values)
 {
-    int c[7] = {c1, c2, c3, c4, c5, c6, c7};
-    int best = 0, bestValue = 0x7FFFFFFF;
+    int best = 0;
     for (int r = 0; r < 21; r++) {
         int five[5];
         for (int i = 0; i < 5; i++)
             five[i] = c[comb7[r][i]];
-        int v = evalCards(five, 5);
-        if (v < bestValue) {
-            bestValue = v;
+        values[r] = evalCards(five, 5);
+        if (values[r] < values[best])
             best = r;
-        }
     }
     return best;
+}
+
+/* index 0..20 (row order of comb7) of the first five-card subset with the best class */
+EXPORT int WhichComb7(int c1, int c2, int c3, int c4, int c5, int c6, int c7)
+{
+    int c[7] = {c1, c2, c3, c4, c5, c6, c7};
+    int values[21];
+    return evalSubsets(c, values);
 }
 
 /* card indices in; the classes of the 21 subsets (comb7 order) and their minimum out */
@@ -395,16 +362,7 @@ EXPORT void calc7_AllNew(int c1, int c2, int c3, int c4, int c5, int c6, int c7,
                          int *cardvalue, int *winnervalue)
 {
     int c[7] = {kevInt(c1), kevInt(c2), kevInt(c3), kevInt(c4), kevInt(c5), kevInt(c6), kevInt(c7)};
-    int best = 0x7FFFFFFF;
-    for (int r = 0; r < 21; r++) {
-        int five[5];
-        for (int i = 0; i < 5; i++)
-            five[i] = c[comb7[r][i]];
-        cardvalue[r] = evalCards(five, 5);
-        if (cardvalue[r] < best)
-            best = cardvalue[r];
-    }
-    *winnervalue = best;
+    *winnervalue = cardvalue[evalSubsets(c, cardvalue)];
 }
 
 /* 2+2 numbers (1..52) in; the 2+2 value of the seven cards out */
@@ -450,6 +408,23 @@ EXPORT void CalcWinTieTwoPlusTwo(const int *bridge, const int *pockets, int nrPl
     addWinTie(v, nrPlayer, 0, winTie);
 }
 
+/* permsLeft times: step, then score the deal as CalcWinTieTwoPlusTwo does with the HandRanks
+ * table hr, or as CalcWinTieStandard does when hr is 0 (slots 0..4 board, pockets from 5 on) */
+static void stepAndScore(int *it, int *inUse, int *manip, int arraySize, int nrPlayer,
+                         const int *hr, uint64_t *winTie, int permsLeft)
+{
+    Perm p;
+    permInit(&p, it, inUse, manip, arraySize, hr ? 1 : 0);
+    for (int i = 0; i < permsLeft && nrPlayer > 0; i++) {
+        if (!permStep(&p))
+            break;
+        if (hr)
+            CalcWinTieTwoPlusTwo(it, it + 5, nrPlayer, hr, winTie);
+        else
+            CalcWinTieStandard(it, it + 5, nrPlayer, winTie);
+    }
+}
+
 /* skip functions: advance the state by iterations steps (Kev: cards 0..51, 2+2: 1..52) */
 EXPORT void makePermVB(int *it, int *inUse, int *manip, int arraySize, uint64_t iterations)
 {
@@ -478,25 +453,25 @@ EXPORT void makePermAndCalc(int *it, int *inUse, int *manip, int arraySize, int 
 {
     (void)cardValue;
     (void)winnerValue;
-    stepAndScoreKev(it, inUse, manip, arraySize, nrPlayer, winTie, permsLeft);
+    stepAndScore(it, inUse, manip, arraySize, nrPlayer, 0, winTie, permsLeft);
 }
 
 EXPORT void makePermAndCalcOnlyBridge(int *it, int *inUse, int *manip, int arraySize, int nrPlayer,
                                       int *cardValue, uint64_t *winTie, int permsLeft)
 {
     (void)cardValue;
-    stepAndScoreKev(it, inUse, manip, arraySize, nrPlayer, winTie, permsLeft);
+    stepAndScore(it, inUse, manip, arraySize, nrPlayer, 0, winTie, permsLeft);
 }
 
 EXPORT void makePermAndCalcTwoPlusTwo(int *it, int *inUse, int *manip, int arraySize, int nrPlayer,
                                       const int *hr, uint64_t *winTie, int permsLeft)
 {
-    stepAndScoreTwoPlusTwo(it, inUse, manip, arraySize, nrPlayer, hr, winTie, permsLeft);
+    stepAndScore(it, inUse, manip, arraySize, nrPlayer, hr, winTie, permsLeft);
 }
 
 EXPORT void makePermAndCalcOnlyBridgeTwoPlusTwo(int *it, int *inUse, int *manip, int arraySize,
                                                 int nrPlayer, const int *hr, uint64_t *winTie,
                                                 int permsLeft)
 {
-    stepAndScoreTwoPlusTwo(it, inUse, manip, arraySize, nrPlayer, hr, winTie, permsLeft);
+    stepAndScore(it, inUse, manip, arraySize, nrPlayer, hr, winTie, permsLeft);
 }
