@@ -229,8 +229,8 @@ Public MustInherit Class Ai
     ''' Rank of a pocket pair, 2 (deuces) to 14 (aces), or 0 when the pocket cards are no pair.
     ''' </summary>
     Protected Function HasPair() As Integer
-        Dim firstRank As Integer = RankOf(_pocketCards(0)(True))
-        If firstRank = RankOf(_pocketCards(1)(True)) Then Return firstRank
+        Dim firstRank As Integer = RankOf(_pocketCards(0))
+        If firstRank = RankOf(_pocketCards(1)) Then Return firstRank
         Return 0
     End Function
 
@@ -240,11 +240,9 @@ Public MustInherit Class Ai
     ''' any other hand gives 100.
     ''' </summary>
     Protected Function HasGoodSuitedConnectors() As Integer
-        Dim firstNumber As Integer = _pocketCards(0)(True)
-        Dim secondNumber As Integer = _pocketCards(1)(True)
-        If SuitOf(firstNumber) <> SuitOf(secondNumber) Then Return 100
-        Dim higherRank As Integer = Math.Max(RankOf(firstNumber), RankOf(secondNumber))
-        Dim lowerRank As Integer = Math.Min(RankOf(firstNumber), RankOf(secondNumber))
+        If _pocketCards(0).Suit <> _pocketCards(1).Suit Then Return 100
+        Dim higherRank As Integer = Math.Max(RankOf(_pocketCards(0)), RankOf(_pocketCards(1)))
+        Dim lowerRank As Integer = Math.Min(RankOf(_pocketCards(0)), RankOf(_pocketCards(1)))
         If higherRank = 14 AndAlso lowerRank = 2 Then
             higherRank = 2
             lowerRank = 1
@@ -257,11 +255,7 @@ Public MustInherit Class Ai
     ''' The largest number of bridge cards that share one suit (0 before the flop).
     ''' </summary>
     Protected Function NrMostBridgeColor() As Integer
-        Dim suitCounts(3) As Integer
-        For Each cardNumber As Integer In GetBridgeNumbers()
-            suitCounts(SuitOf(cardNumber)) += 1
-        Next
-        Return suitCounts.Max
+        Return CountSuits(GetBridgeCards()).Max
     End Function
 
     ''' <summary>
@@ -282,8 +276,8 @@ Public MustInherit Class Ai
     ''' </summary>
     Protected Function DoPairCheck() As OnePairCheckResult
         Dim bridgeRanks As List(Of Integer) = GetBridgeRanks()
-        Dim firstRank As Integer = RankOf(_pocketCards(0)(True))
-        Dim secondRank As Integer = RankOf(_pocketCards(1)(True))
+        Dim firstRank As Integer = RankOf(_pocketCards(0))
+        Dim secondRank As Integer = RankOf(_pocketCards(1))
         Dim pairRank As Integer
         Dim kickerRank As Integer
         Dim position As Integer
@@ -321,8 +315,8 @@ Public MustInherit Class Ai
         Next
         If pairedOnBridge.Count <> 1 Then Return New TwoPairsCheckResult(pairedOnBridge.Count, 0)
 
-        Dim firstRank As Integer = RankOf(_pocketCards(0)(True))
-        Dim secondRank As Integer = RankOf(_pocketCards(1)(True))
+        Dim firstRank As Integer = RankOf(_pocketCards(0))
+        Dim secondRank As Integer = RankOf(_pocketCards(1))
         Dim myPairRank As Integer
         If firstRank = secondRank Then
             myPairRank = firstRank
@@ -352,8 +346,8 @@ Public MustInherit Class Ai
     ''' </summary>
     Protected Function ThreeOfAKindCheck() As Integer
         Dim bridgeRanks As List(Of Integer) = GetBridgeRanks()
-        Dim firstRank As Integer = RankOf(_pocketCards(0)(True))
-        Dim secondRank As Integer = RankOf(_pocketCards(1)(True))
+        Dim firstRank As Integer = RankOf(_pocketCards(0))
+        Dim secondRank As Integer = RankOf(_pocketCards(1))
         If firstRank = secondRank Then
             If bridgeRanks.Contains(firstRank) Then Return 2
         End If
@@ -372,12 +366,12 @@ Public MustInherit Class Ai
         ' Index 1 to 14, the ace stands at both ends.
         Dim present(14) As Boolean
         Dim mine(14) As Boolean
-        For Each cardNumber As Integer In GetBridgeNumbers()
-            MarkRank(present, RankOf(cardNumber))
+        For Each bridgeCard As Card In GetBridgeCards()
+            MarkRank(present, RankOf(bridgeCard))
         Next
         For Each pocketCard As Card In _pocketCards
-            MarkRank(present, RankOf(pocketCard(True)))
-            MarkRank(mine, RankOf(pocketCard(True)))
+            MarkRank(present, RankOf(pocketCard))
+            MarkRank(mine, RankOf(pocketCard))
         Next
 
         For lowest As Integer = 10 To 1 Step -1
@@ -410,15 +404,9 @@ Public MustInherit Class Ai
     ''' suited (IsBridgeSuited) and I hold none of its suit, else 0.
     ''' </summary>
     Protected Function DoFlushDrawCheck() As FlushDrawCheckResult
-        Dim bridgeNumbers As List(Of Integer) = GetBridgeNumbers()
-        Dim bridgeSuitCounts(3) As Integer
-        Dim mySuitCounts(3) As Integer
-        For Each cardNumber As Integer In bridgeNumbers
-            bridgeSuitCounts(SuitOf(cardNumber)) += 1
-        Next
-        For Each pocketCard As Card In _pocketCards
-            mySuitCounts(SuitOf(pocketCard(True))) += 1
-        Next
+        Dim bridgeCards As List(Of Card) = GetBridgeCards()
+        Dim bridgeSuitCounts As Integer() = CountSuits(bridgeCards)
+        Dim mySuitCounts As Integer() = CountSuits(_pocketCards)
 
         Dim drawSuit As Integer = -1
         For suit As Integer = 0 To 3
@@ -429,18 +417,23 @@ Public MustInherit Class Ai
 
         If drawSuit = -1 Then
             Dim mostBridgeSuit As Integer = Array.IndexOf(bridgeSuitCounts, bridgeSuitCounts.Max)
-            If IsBridgeSuited() AndAlso mySuitCounts(mostBridgeSuit) = 0 Then Return New FlushDrawCheckResult(-1, 0)
+            ' Three bridge cards of that suit make the bridge suited, as IsBridgeSuited says.
+            If bridgeSuitCounts(mostBridgeSuit) >= 3 AndAlso mySuitCounts(mostBridgeSuit) = 0 Then Return New FlushDrawCheckResult(-1, 0)
             Return New FlushDrawCheckResult(0, 0)
         End If
 
         Dim myHighestRank As Integer = 0
         For Each pocketCard As Card In _pocketCards
-            If SuitOf(pocketCard(True)) = drawSuit Then myHighestRank = Math.Max(myHighestRank, RankOf(pocketCard(True)))
+            If pocketCard.Suit = drawSuit Then myHighestRank = Math.Max(myHighestRank, RankOf(pocketCard))
+        Next
+        ' Ranks of that suit in my hand or on the bridge, which no opponent can hold.
+        Dim seenRanks As New List(Of Integer)
+        For Each seenCard As Card In bridgeCards.Concat(_pocketCards)
+            If seenCard.Suit = drawSuit Then seenRanks.Add(RankOf(seenCard))
         Next
         Dim overcards As Integer = 0
         For rank As Integer = myHighestRank + 1 To 14
-            Dim cardNumber As Integer = drawSuit * 13 + rank - 2
-            If Not bridgeNumbers.Contains(cardNumber) AndAlso _pocketCards(0)(True) <> cardNumber AndAlso _pocketCards(1)(True) <> cardNumber Then overcards += 1
+            If Not seenRanks.Contains(rank) Then overcards += 1
         Next
         Return New FlushDrawCheckResult(mySuitCounts(drawSuit), overcards)
     End Function
@@ -515,13 +508,13 @@ Public MustInherit Class Ai
 
 #Region "Helpers"
     ''' <summary>
-    ''' Numbers (0 to 51) of the bridge cards dealt so far.
+    ''' The bridge cards dealt so far; an empty slot holds a card numbered -1.
     ''' </summary>
-    Private Function GetBridgeNumbers() As List(Of Integer)
-        Dim result As New List(Of Integer)
+    Private Function GetBridgeCards() As List(Of Card)
+        Dim result As New List(Of Card)
         For i As Integer = 0 To 4
-            Dim cardNumber As Integer = _currentHandState.Bridge.GetBridgeCard(i)(True)
-            If cardNumber >= 0 Then result.Add(cardNumber)
+            Dim bridgeCard As Card = _currentHandState.Bridge.GetBridgeCard(i)
+            If bridgeCard(True) >= 0 Then result.Add(bridgeCard)
         Next
         Return result
     End Function
@@ -530,22 +523,25 @@ Public MustInherit Class Ai
     ''' Ranks (2 to 14) of the bridge cards dealt so far.
     ''' </summary>
     Private Function GetBridgeRanks() As List(Of Integer)
-        Dim result As New List(Of Integer)
-        For Each cardNumber As Integer In GetBridgeNumbers()
-            result.Add(RankOf(cardNumber))
-        Next
-        Return result
+        Return GetBridgeCards().ConvertAll(Function(bridgeCard) RankOf(bridgeCard))
     End Function
 
     ''' <summary>
-    ''' Rank 2 to 14 (ace) of a card number, as in TablePlayer.HoleRank.
+    ''' Rank 2 to 14 (ace) of a card, as in TablePlayer.HoleRank.
     ''' </summary>
-    Private Shared Function RankOf(inCardNumber As Integer) As Integer
-        Return inCardNumber Mod 13 + 2
+    Private Shared Function RankOf(inCard As Card) As Integer
+        Return inCard.Face + 2
     End Function
 
-    Private Shared Function SuitOf(inCardNumber As Integer) As Integer
-        Return inCardNumber \ 13
+    ''' <summary>
+    ''' How many of the cards are of each suit, indexed by CardSuit (hearts 0 to clubs 3).
+    ''' </summary>
+    Private Shared Function CountSuits(inCards As IEnumerable(Of Card)) As Integer()
+        Dim suitCounts(3) As Integer
+        For Each countedCard As Card In inCards
+            suitCounts(countedCard.Suit) += 1
+        Next
+        Return suitCounts
     End Function
 
     Private Shared Sub MarkRank(inRanks As Boolean(), inRank As Integer)
