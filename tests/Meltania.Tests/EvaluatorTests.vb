@@ -1,6 +1,5 @@
 Imports System.Globalization
 Imports System.IO
-Imports System.Reflection
 Imports System.Threading
 Imports Meltania.Common
 Imports Meltania.Common.Forms
@@ -76,11 +75,11 @@ Public Class EvaluatorTests
 
             ' AhAs against KdKc on 2c 7d 9h Ts: 44 rivers, 42 for the aces, 2 for the kings. A
             ' click on a result label shows the counts.
-            ClickOn(Find(Of Label)(evaluator, "LblWin0"))
+            Raise(Find(Of Label)(evaluator, "LblWin0"), "OnClick")
             Assert.EndsWith("42", Find(Of Label)(evaluator, "LblWin0").Text)
             Assert.EndsWith("0", Find(Of Label)(evaluator, "LblTie0").Text)
             Assert.EndsWith("2", Find(Of Label)(evaluator, "LblLost0").Text)
-            ClickOn(Find(Of Label)(evaluator, "LblWin1"))
+            Raise(Find(Of Label)(evaluator, "LblWin1"), "OnClick")
             Assert.EndsWith("2", Find(Of Label)(evaluator, "LblWin1").Text)
             Assert.EndsWith("42", Find(Of Label)(evaluator, "LblLost1").Text)
         End Using
@@ -94,7 +93,7 @@ Public Class EvaluatorTests
             Find(Of Button)(evaluator, "BtnSimulation").PerformClick()
             WaitForResults(evaluator)
 
-            ClickOn(Find(Of Label)(evaluator, "LblWin0"))
+            Raise(Find(Of Label)(evaluator, "LblWin0"), "OnClick")
             Dim wins As Integer = CountIn(Find(Of Label)(evaluator, "LblWin0"))
             Dim ties As Integer = CountIn(Find(Of Label)(evaluator, "LblTie0"))
             Dim losses As Integer = CountIn(Find(Of Label)(evaluator, "LblLost0"))
@@ -129,9 +128,9 @@ Public Class EvaluatorTests
             WaitForResults(evaluator)
             ' Loaded with its two players and three board cards: 990 deals, 907 and 83 wins.
             Assert.Equal(0, Find(Of ComboBox)(evaluator, "CmbNumberPlayers").SelectedIndex)
-            ClickOn(Find(Of Label)(evaluator, "LblWin0"))
+            Raise(Find(Of Label)(evaluator, "LblWin0"), "OnClick")
             Assert.EndsWith("907", Find(Of Label)(evaluator, "LblWin0").Text)
-            ClickOn(Find(Of Label)(evaluator, "LblWin1"))
+            Raise(Find(Of Label)(evaluator, "LblWin1"), "OnClick")
             Assert.EndsWith("83", Find(Of Label)(evaluator, "LblWin1").Text)
 
             ' File, Delete: the saved entry in the dialog's menu, and Yes.
@@ -171,18 +170,9 @@ Public Class EvaluatorTests
         Return evaluator
     End Function
 
-    Private Shared Function Find(Of T As Control)(inParent As Control, inName As String) As T
-        Return DirectCast(inParent.Controls.Find(inName, True)(0), T)
-    End Function
-
     Private Shared Function MenuItem(inEvaluator As FormEvaluator, inName As String) As ToolStripMenuItem
         Return DirectCast(Find(Of MenuStrip)(inEvaluator, "MenuStripEvalMain").Items(inName), ToolStripMenuItem)
     End Function
-
-    ''' <summary>A mouse click on a control that has no PerformClick.</summary>
-    Private Shared Sub ClickOn(inControl As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(inControl, {EventArgs.Empty})
-    End Sub
 
     Private Shared Function CountIn(inLabel As Label) As Integer
         Return Integer.Parse(inLabel.Text.Split(" "c).Last())
@@ -202,7 +192,7 @@ Public Class EvaluatorTests
         Next
         For i As Integer = 0 To boxes.Count - 1
             _cardsToPick.Enqueue(cards(i))
-            ClickOn(Find(Of Control)(inEvaluator, boxes(i)))
+            Raise(Find(Of Control)(inEvaluator, boxes(i)), "OnClick")
         Next
         Assert.Empty(_cardsToPick)
     End Sub
@@ -234,8 +224,8 @@ Public Class EvaluatorTests
         If chooser IsNot Nothing AndAlso _cardsToPick.Count > 0 Then
             Dim card As String = _cardsToPick.Dequeue()
             Dim suit As String = {"Heart", "Diamond", "Spade", "Club"}("HDSC".IndexOf(card(1)))
-            ClickOn(Find(Of PictureBox)(chooser, "Pct" & suit))
-            ClickOn(Find(Of PictureBox)(chooser, "Pct" & (2 + "23456789TJQKA".IndexOf(card(0))).ToString("00")))
+            Raise(Find(Of PictureBox)(chooser, "Pct" & suit), "OnClick")
+            Raise(Find(Of PictureBox)(chooser, "Pct" & (2 + "23456789TJQKA".IndexOf(card(0))).ToString("00")), "OnClick")
             Find(Of Button)(chooser, "BtnSelect").PerformClick()
         End If
         If _dialogSteps.Count > 0 AndAlso _dialogSteps.Peek()() Then _dialogSteps.Dequeue()

@@ -148,18 +148,14 @@ Public Class NetworkTests
 
             Using join As New FormJoinGame
                 join.Show()
-                Assert.Equal("127.0.0.1", join.Controls.Find("TxtIPAdress", True)(0).Text)
-                join.Controls.Find("TxtPort", True)(0).Text = CStr(DirectCast(listener.LocalEndPoint, IPEndPoint).Port)
-                join.Controls.Find("TxtNameOfPlayer", True)(0).Text = "Guest"
-                DirectCast(join.Controls.Find("BtnConnect", True)(0), Button).PerformClick()
+                Assert.Equal("127.0.0.1", Find(Of TextBox)(join, "TxtIPAdress").Text)
+                Find(Of TextBox)(join, "TxtPort").Text = CStr(DirectCast(listener.LocalEndPoint, IPEndPoint).Port)
+                Find(Of TextBox)(join, "TxtNameOfPlayer").Text = "Guest"
+                Find(Of Button)(join, "BtnConnect").PerformClick()
                 ' The dialog's worker writes its log through this thread, so the loop runs it; the
                 ' worker has joined when both seats are listed.
                 Dim joined As IFormJoinGame = join
-                Dim until As Date = Date.Now.AddSeconds(20)
-                Do While joined.GetConnectedPlayers().Count < 2 AndAlso Date.Now < until
-                    Application.DoEvents()
-                    Thread.Sleep(10)
-                Loop
+                WaitFor(Function() joined.GetConnectedPlayers().Count >= 2, 20)
                 Assert.True(server.Wait(1000))
                 Assert.Equal({"Guest", "Host"}, joined.GetConnectedPlayers().Select(Function(p) p.Name).ToArray())
                 Assert.Equal((5, 10), (joined.ReceivedSb, joined.ReceivedBb))

@@ -16,19 +16,6 @@ Public Class OfflineGameTests
 
 #Region "Helpers"
 
-    Private Shared Function Find(Of T As Control)(inRoot As Control, inName As String) As T
-        Return DirectCast(inRoot.Controls.Find(inName, True).Single(), T)
-    End Function
-
-    Private Shared Sub WaitFor(inCondition As Func(Of Boolean), Optional inSeconds As Integer = 90)
-        Dim watch As Stopwatch = Stopwatch.StartNew()
-        While Not inCondition()
-            If watch.Elapsed.TotalSeconds > inSeconds Then Throw New TimeoutException()
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-    End Sub
-
     ''' <summary>
     ''' The message the dialog's error provider shows beside a box.
     ''' </summary>

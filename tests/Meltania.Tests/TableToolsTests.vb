@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports Meltania.Common
 Imports Meltania.Enums
 Imports Meltania.Evaluator
@@ -16,17 +15,6 @@ Public Class TableToolsTests
     Private Shared Function CashGame() As GameType
         Return New GameType(CashOrTounrey.Cashgame, Nothing, Nothing, Nothing, Nothing, 0, 0, NetworkType.Offline, False)
     End Function
-
-    Private Shared Function Find(Of T As Control)(inParent As Control, inName As String) As T
-        Return DirectCast(inParent.Controls.Find(inName, True)(0), T)
-    End Function
-
-    ''' <summary>
-    ''' Raises a mouse event the way a user's click does (inWhat: "OnClick", "OnDoubleClick").
-    ''' </summary>
-    Private Shared Sub Raise(inControl As Control, inWhat As String)
-        GetType(Control).GetMethod(inWhat, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(inControl, {EventArgs.Empty})
-    End Sub
 
     ''' <summary>
     ''' Runs inAction on the first visible form of type T (and named inTypeName, if given), from
@@ -72,14 +60,6 @@ Public Class TableToolsTests
                 Find(Of Button)(chooser, "BtnSelect").PerformClick()
             End Sub)
         Raise(Find(Of Control)(inOptions, inPocket), "OnClick")
-    End Sub
-
-    Private Shared Sub Pump(inUntil As Func(Of Boolean), inSeconds As Integer)
-        Dim endTime As Date = Date.Now.AddSeconds(inSeconds)
-        While Not inUntil() AndAlso Date.Now < endTime
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
     End Sub
 
     <Fact>
@@ -163,7 +143,7 @@ Public Class TableToolsTests
             Dim logic As OfflineTableLogic = DirectCast(table.TableLogic, OfflineTableLogic)
             ' Every seat is an AI, so the hands play themselves.
             Find(Of Button)(table, "BtnStart").PerformClick()
-            Pump(Function() logic.CurrentHandState.GetHandNumber > 2, 90)
+            WaitFor(Function() logic.CurrentHandState.GetHandNumber > 2, 90)
 
             logic.ShowLogWindow()
             Dim log As String = Find(Of RichTextBox)(Application.OpenForms.OfType(Of FormShowLog)().First(), "LogWindow").Text
@@ -181,7 +161,7 @@ Public Class TableToolsTests
             Assert.True(handsCounted >= 2, "hands counted: " & handsCounted)
 
             table.Close()
-            Pump(Function() table.IsDisposed OrElse Not table.Visible, 30)
+            WaitFor(Function() table.IsDisposed OrElse Not table.Visible, 30)
         End Using
     End Sub
 
