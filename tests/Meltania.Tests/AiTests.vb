@@ -134,6 +134,7 @@ Public Class AiTests
             Next
             ' Six seats: the plug-ins' tables do not know ten players still in on the turn.
             table.DeactivateDoesNotPlayAtBegin(6)
+            Dim aiLog As TextBoxBase = Find(Of TextBoxBase)(DirectCast(GetType(TableLogic).GetField("_formDebugWindow", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(table), Form), "TxtDebug")
             RunTableStep(table, "InitGame")
             RunTableStep(table, "StartTheNextStage")
             For Each stage As StageOfHand In {StageOfHand.Preflop, StageOfHand.Flop, StageOfHand.Turn, StageOfHand.River}
@@ -142,6 +143,9 @@ Public Class AiTests
                 Dim decision As Decision = current.UsedKi.MakeDecision({50, 5, 45}, current.CalcMyHandValue)
                 Assert.Same(current, decision.ConcernedPlayer)
                 Assert.Equal(inName, decision.KIthatDecided.Name)
+                ' The AI log gets a line with the ai, the stage, what it was given and its decision.
+                Dim logLine As String = aiLog.Text.TrimEnd().Split(ControlChars.Lf).Last()
+                Assert.StartsWith(inName & " " & stage.ToString & ": 50.0% / 5.0%, " & current.CalcMyHandValue & " -> " & decision.GetKIsTip, logLine)
                 ' Everybody checks or calls, so the table goes on to the next stage.
                 Dim nextPlayer As TablePlayer = current
                 Do

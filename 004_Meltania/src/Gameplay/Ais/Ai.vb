@@ -91,7 +91,7 @@ Public MustInherit Class Ai
     End Property
 
     ''' <summary>
-    ''' Kept for debugging only; no line is written by the base class.
+    ''' The AI log: MakeDecision writes a line into it for each decision.
     ''' </summary>
     Friend WriteOnly Property SetIDebugWindowGui As IFormDebugWindow
         Set(value As IFormDebugWindow)
@@ -130,25 +130,30 @@ Public MustInherit Class Ai
     End Sub
 
     ''' <summary>
-    ''' Stores the odds and the hand value, then lets the plug-in decide for the current stage.
+    ''' Stores the odds and the hand value, lets the plug-in decide for the current stage and writes
+    ''' the decision into the AI log.
     ''' </summary>
     ''' <param name="inPercent">Win, tie and the rest in percent.</param>
     ''' <param name="inHandValue">Hand class 1 to 7462, lower is better; -1 preflop.</param>
     Friend Function MakeDecision(inPercent As Single(), inHandValue As Integer) As Decision
         _resultPercent = inPercent
         _handValue = inHandValue
+        Dim result As Decision
         Select Case _currentHandState.GetHandStage
             Case StageOfHand.Preflop
-                Return MakePreflopDecision()
+                result = MakePreflopDecision()
             Case StageOfHand.Flop
-                Return MakeFlopDecision()
+                result = MakeFlopDecision()
             Case StageOfHand.Turn
-                Return MakeTurnDecision()
+                result = MakeTurnDecision()
             Case StageOfHand.River
-                Return MakeRiverDecision()
+                result = MakeRiverDecision()
             Case Else
                 Throw New InternalErrorException(My.Resources.Sprache.errIntInvalidStage & " " & _currentHandState.GetHandStage.ToString)
         End Select
+        _formDebugWindow.AddDebugLine(String.Format(Globalization.CultureInfo.InvariantCulture, "{0} {1}: {2:0.0}% / {3:0.0}%, {4} -> {5} {6}",
+                                                    Name, _currentHandState.GetHandStage, inPercent(0), inPercent(1), inHandValue, result.GetKIsTip, _aiStateObject))
+        Return result
     End Function
 #End Region
 

@@ -51,7 +51,7 @@ Friend Class FormDebugWindow
 
     Private Sub AddDebugLine(ByVal inLine As String) Implements IFormDebugWindow.AddDebugLine
         ' EndInvoke blocks a caller on another thread until the UI thread has appended its line.
-        If TxtDebug.InvokeRequired Then
+        If Me.InvokeRequired Then
             Dim d As New AddDebugLineDelegate(AddressOf AddMyDebugLine)
 
             Dim result As IAsyncResult = Me.BeginInvoke(d, New Object() {inLine})
