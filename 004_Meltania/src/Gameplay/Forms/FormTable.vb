@@ -62,7 +62,10 @@ Partial Class FormTable
         ' Add any initialization after the InitializeComponent() call.
         UpdatePotDetailsMenu(Me, New IntegerEventArgs(0))
         ' Under Mono a container hidden before the window exists never shows its children later, so the
-        ' hero's controls start visible and are hidden once the table is on screen.
+        ' hero's controls start visible and are hidden once the table is on screen. The message below the
+        ' board does the same, so its window belongs to this thread and not to the game thread that shows it.
+        TxtMessageAfterHand.Visible = True
+        AddHandler Shown, Sub() TxtMessageAfterHand.Visible = False
         AddHandler Shown, Sub() SetMyVisibleTableLayoutPanelButtons(False)
         AddHandler Shown, Sub() SetMyVisibleRaiseControls(False)
         AddHandler Shown, Sub() SetMyVisibleTableLayoutPanelDetailBox(False)
