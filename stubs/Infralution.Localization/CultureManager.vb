@@ -55,12 +55,13 @@ Public Class CultureManager
             Return _applicationUICulture
         End Get
         Set(value As CultureInfo)
+            Dim oldCulture As CultureInfo = ApplicationUICulture
             _applicationUICulture = value
             Thread.CurrentThread.CurrentUICulture = value
             ' The forms' handlers read texts by CurrentCulture, so it has to be switched first.
             Thread.CurrentThread.CurrentCulture = value
             For Each manager As CultureManager In _instances.ToArray()
-                manager.ChangeCulture(value)
+                manager.ChangeCulture(value, oldCulture)
             Next
         End Set
     End Property
@@ -70,20 +71,23 @@ Public Class CultureManager
         MyBase.Dispose(inDisposing)
     End Sub
 
-    Private Sub ChangeCulture(inCulture As CultureInfo)
+    Private Sub ChangeCulture(inCulture As CultureInfo, inOldCulture As CultureInfo)
         If ManagedControl Is Nothing OrElse ManagedControl.IsDisposed Then Return
         ManagedControl.SuspendLayout()
-        ApplyResources(inCulture)
+        ApplyResources(inCulture, inOldCulture)
         ManagedControl.ResumeLayout()
         RaiseEvent UICultureChanged(inCulture)
     End Sub
 
     ''' <summary>
     ''' Applies the "Name.Property" entries of the form's resources, its base forms' first, to
-    ''' the form ("$this") and to its controls and menu items of that Name.
+    ''' the form ("$this") and to its controls and menu items of that Name. Only the entries that
+    ''' the new or the old culture's own resources hold are applied, with the new culture's value
+    ''' (the neutral one where it has none); the rest (sizes, locations) stays as it is at run time.
     ''' </summary>
-    Private Sub ApplyResources(inCulture As CultureInfo)
+    Private Sub ApplyResources(inCulture As CultureInfo, inOldCulture As CultureInfo)
         Dim values As New Dictionary(Of String, Object)
+        Dim changedKeys As New HashSet(Of String)
         Dim types As New List(Of Type)
         Dim formType As Type = ManagedControl.GetType()
         While formType IsNot Nothing AndAlso formType.Assembly IsNot GetType(Control).Assembly
@@ -98,14 +102,22 @@ Public Class CultureManager
             If culture.Equals(CultureInfo.InvariantCulture) Then Exit Do
             culture = culture.Parent
         Loop
+        ' The culture switched from: its own resources name entries to apply, but give no values.
+        Dim oldCultures As New List(Of CultureInfo)
+        culture = inOldCulture
+        While Not culture.Equals(CultureInfo.InvariantCulture)
+            oldCultures.Add(culture)
+            culture = culture.Parent
+        End While
         For Each t As Type In types
             If t.Assembly.GetManifestResourceInfo(t.FullName & ".resources") Is Nothing Then Continue For
             Dim manager As New ComponentResourceManager(t)
-            For Each c As CultureInfo In cultures
+            For Each c As CultureInfo In cultures.Concat(oldCultures)
                 Dim resourceSet As ResourceSet = manager.GetResourceSet(c, True, False)
                 If resourceSet Is Nothing Then Continue For
                 For Each entry As DictionaryEntry In resourceSet
-                    values(CStr(entry.Key)) = entry.Value
+                    If cultures.Contains(c) Then values(CStr(entry.Key)) = entry.Value
+                    If Not c.Equals(CultureInfo.InvariantCulture) Then changedKeys.Add(CStr(entry.Key))
                 Next
             Next
         Next
@@ -115,6 +127,7 @@ Public Class CultureManager
         AddControls(ManagedControl, components)
 
         For Each pair As KeyValuePair(Of String, Object) In values
+            If Not changedKeys.Contains(pair.Key) Then Continue For
             Dim dot As Integer = pair.Key.IndexOf("."c)
             If dot <= 0 Then Continue For
             Dim componentName As String = pair.Key.Substring(0, dot)

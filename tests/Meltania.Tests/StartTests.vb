@@ -1,8 +1,10 @@
 Imports Meltania.Common
 Imports Meltania.Common.Forms
+Imports Meltania.Gameplay.Forms
 
 ''' <summary>
-''' Start (welcome window), language switch through the CultureManager, and the message box.
+''' Start (welcome window), About and Exit, language switch through the CultureManager, and the
+''' message box.
 ''' </summary>
 Public Class StartTests
 
@@ -17,6 +19,35 @@ Public Class StartTests
             Next
             Assert.NotEmpty(welcome.Controls("BtnExitProgram").Text)
             Assert.Equal({"Deutsch", "English"}, DirectCast(welcome.Controls("CmbChooseLanguage"), ComboBox).Items.Cast(Of String)())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsItsWindowAndExitAsksBeforeClosingTheTable()
+        Dim asked As Boolean = False
+        ' The set-up dialog and Exit's question wait in modal loops, which run this timer: it starts
+        ' the dialog's table as it is filled in and answers Yes to the question.
+        Using welcome As New FormWelcome, driver As New Timer With {.Interval = 50}
+            AddHandler driver.Tick,
+                Sub()
+                    Dim setup As FormChoosePreSettings = Application.OpenForms.OfType(Of FormChoosePreSettings)().FirstOrDefault()
+                    If setup IsNot Nothing Then Find(Of Button)(setup, "btnStart").PerformClick()
+                    Dim question As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+                    If question Is Nothing Then Return
+                    asked = True
+                    question.DialogResult = DialogResult.Yes
+                End Sub
+            driver.Start()
+            welcome.Show()
+            Raise(welcome.Controls("LblAbout"), "OnClick")
+            Dim about As FormAbout = Application.OpenForms.OfType(Of FormAbout)().Single()
+            Raise(welcome.Controls("LblLocalGame"), "OnClick")
+            Dim table As FormOfflineTable = Application.OpenForms.OfType(Of FormOfflineTable)().Single()
+
+            Find(Of Button)(welcome, "BtnExitProgram").PerformClick()
+            Assert.True(asked)
+            WaitFor(Function() welcome.IsDisposed AndAlso table.IsDisposed)
+            about.Close()
         End Using
     End Sub
 
