@@ -133,8 +133,12 @@ Public Class EvaluatorTests
             Raise(Find(Of Label)(evaluator, "LblWin1"), "OnClick")
             Assert.EndsWith("83", Find(Of Label)(evaluator, "LblWin1").Text)
 
-            ' File, Delete: the saved entry in the dialog's menu, and Yes.
-            _dialogSteps.Enqueue(Function() ClickMenu(Of FormDeleteShowdown)("Test showdown"))
+            ' The user has had a look into the Showdowns menu. File, Delete: the mouse on the saved
+            ' entry in the dialog's menu, and Yes.
+            showdowns.ShowDropDown()
+            Application.DoEvents()
+            showdowns.HideDropDown()
+            _dialogSteps.Enqueue(Function() MouseOnMenu(Of FormDeleteShowdown)("Test showdown"))
             _dialogSteps.Enqueue(AddressOf AnswerYes)
             fileMenu.DropDownItems(1).PerformClick()
             Assert.Empty(_dialogSteps)
@@ -249,6 +253,27 @@ Public Class EvaluatorTests
             item = item.DropDownItems.OfType(Of ToolStripMenuItem)().Single(Function(i) i.Text = text)
         Next
         dialog.BeginInvoke(New Action(AddressOf item.PerformClick))
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Opens the dialog's menu and clicks the entry below its root with the mouse: the pointer
+    ''' moves onto it, presses and lets go. A click that hits nothing closes the dialog, so the test
+    ''' fails instead of waiting.
+    ''' </summary>
+    Private Shared Function MouseOnMenu(Of T As Form)(inText As String) As Boolean
+        Dim dialog As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+        If dialog Is Nothing Then Return False
+        Dim root As ToolStripMenuItem = DirectCast(dialog.Controls.OfType(Of MenuStrip)().Single().Items(0), ToolStripMenuItem)
+        root.ShowDropDown()
+        Dim bounds As Rectangle = root.DropDownItems.OfType(Of ToolStripMenuItem)().Single(Function(i) i.Text = inText).Bounds
+        Dim mouse As New MouseEventArgs(MouseButtons.Left, 1, bounds.X + bounds.Width \ 2, bounds.Y + bounds.Height \ 2, 0)
+        dialog.BeginInvoke(New Action(Sub()
+                                          For Each what As String In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
+                                              Raise(root.DropDown, what, mouse)
+                                          Next
+                                          If dialog.DialogResult = DialogResult.None Then dialog.Close()
+                                      End Sub))
         Return True
     End Function
 

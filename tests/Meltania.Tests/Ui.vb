@@ -11,10 +11,11 @@ Friend Module Ui
     End Function
 
     ''' <summary>
-    ''' Raises a mouse event the way a user's click does (inWhat: "OnClick", "OnDoubleClick").
+    ''' Raises a mouse event the way a user's click does (inWhat: "OnClick", "OnDoubleClick", or
+    ''' "OnMouseMove", "OnMouseDown", "OnMouseUp" with the pointer's MouseEventArgs).
     ''' </summary>
-    Friend Sub Raise(inControl As Control, inWhat As String)
-        GetType(Control).GetMethod(inWhat, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(inControl, {EventArgs.Empty})
+    Friend Sub Raise(inControl As Control, inWhat As String, Optional inArgs As EventArgs = Nothing)
+        GetType(Control).GetMethod(inWhat, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(inControl, {If(inArgs, EventArgs.Empty)})
     End Sub
 
     Friend Sub WaitFor(inCondition As Func(Of Boolean), Optional inSeconds As Integer = 90)

@@ -18,10 +18,12 @@ Friend Class FormDeleteShowdown
 
         ' Fügen Sie Initialisierungen nach dem InitializeComponent()-Aufruf hinzu.
         rootToolStripMenuItem.Text = inInterestingCombinationsToolStripMenuItem.Text
-        ' The items are copied into an array first because AddRange gives each item to the new
-        ' owner, which shrinks the source collection while it is being read.
+        ' The items are copied into an array first because the caller's menu is emptied before
+        ' AddRange gives them to this one. Mono's AddRange leaves them in the old menu, whose
+        ' layout they keep, so they would show blank and take no clicks here.
         Dim newItems(inInterestingCombinationsToolStripMenuItem.DropDownItems.Count - 1) As ToolStripItem
         inInterestingCombinationsToolStripMenuItem.DropDownItems.CopyTo(newItems, 0)
+        inInterestingCombinationsToolStripMenuItem.DropDownItems.Clear()
         rootToolStripMenuItem.DropDownItems.AddRange(newItems)
 
         Dim tDd = CType(rootToolStripMenuItem.DropDown, ToolStripDropDownMenu)

@@ -330,7 +330,7 @@ Partial Friend Class FormEvaluator
     ''' </summary>
     Private Sub OpponentCard_DragEnter(sender As Object, e As DragEventArgs)
         If _dragDropCard Is Nothing Then Exit Sub
-        If e.Data.GetDataPresent(DataFormats.Bitmap) Then
+        If e.Data.GetDataPresent(GetType(Bitmap)) Then
             e.Effect = DragDropEffects.Move
         Else
             e.Effect = DragDropEffects.None
@@ -341,10 +341,11 @@ Partial Friend Class FormEvaluator
         If _mouseIsDown Then
             Dim draggedFromCard As CardPictureBox = CType(sender, CardPictureBox)
             _dragDropCard = draggedFromCard
-            ' DoDragDrop blocks until the drop is done, so DragDrop still sees _dragDropCard. It
-            ' is cleared only afterwards.
-            draggedFromCard.DoDragDrop(draggedFromCard.Image, DragDropEffects.Move)
+            ' The flag is cleared first: Mono's drag loop passes mouse moves on to this card, which
+            ' would start another drag. DoDragDrop blocks until the drop is done, so DragDrop still
+            ' sees _dragDropCard. It is cleared only afterwards.
             _mouseIsDown = False
+            draggedFromCard.DoDragDrop(draggedFromCard.Image, DragDropEffects.Move)
             _dragDropCard = Nothing
         End If
     End Sub

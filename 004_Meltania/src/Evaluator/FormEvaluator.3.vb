@@ -108,7 +108,7 @@ Partial Class FormEvaluator
         Else
             tmpOtherLang = "de"
         End If
-        ' Mono keeps items in this menu when the save and delete dialogs add them to their own.
+        ' Anything left in this menu goes, so it holds only what the file gives.
         inCreateUnderWhatItem.DropDownItems.Clear()
 
         ' The validation handler only ever sets this flag, so it must be cleared before each new

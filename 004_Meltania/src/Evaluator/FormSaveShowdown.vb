@@ -22,10 +22,12 @@ Friend Class FormSaveShowdown
         evalSetting.NameOfMenuOtherLanguage = "&Showdowns"
         rootToolStripMenuItem.Tag = evalSetting
 
-        ' The items are gathered into an array first and then added under this form's root, so the
-        ' picker shows the caller's folder tree.
+        ' The items are gathered into an array first, taken out of the caller's menu and then added
+        ' under this form's root, so the picker shows the caller's folder tree. Under Mono, items
+        ' left in the old menu keep its layout and show blank and dead here.
         Dim temp(inInterestingCombinationsToolStripMenuItem.DropDownItems.Count - 1) As ToolStripItem
         inInterestingCombinationsToolStripMenuItem.DropDownItems.CopyTo(temp, 0)
+        inInterestingCombinationsToolStripMenuItem.DropDownItems.Clear()
 
         rootToolStripMenuItem.DropDownItems.AddRange(temp)
         Dim loDD As ToolStripDropDownMenu = DirectCast(rootToolStripMenuItem.DropDown, ToolStripDropDownMenu)
