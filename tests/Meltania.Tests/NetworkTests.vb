@@ -177,6 +177,43 @@ Public Class NetworkTests
     End Sub
 
     <Fact>
+    Public Sub JoinDialogDisconnectButtonLogsTheGuestOff()
+        Using listener As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+            listener.Bind(New IPEndPoint(IPAddress.Loopback, 0))
+            listener.Listen(1)
+            ' The server side as FormServerWaits has it: the handshake, then a guest's LOGOFF comes
+            ' in as an intermediate request while the game has not started.
+            Dim leaving As New TaskCompletionSource(Of IntermediateRequestMessage)
+            Dim server As Task = Task.Run(
+                Sub()
+                    Dim link As New SenderAndReceiver(listener.Accept(), New Ipp20)
+                    AddHandler link.IntermediateReceived, Sub(sender, e) leaving.TrySetResult(e.IntermediateRequestMessage)
+                    link.SendHandshakeIppMessage()
+                    link.SendHandshakeWelcomeMessage(link.ReceiveHandshakeBuyInMessage())
+                    link.ReceiveAckOkMessage()
+                End Sub)
+
+            Using join As New FormJoinGame
+                join.Show()
+                Find(Of TextBox)(join, "TxtPort").Text = CStr(DirectCast(listener.LocalEndPoint, IPEndPoint).Port)
+                Find(Of TextBox)(join, "TxtNameOfPlayer").Text = "Guest"
+                Dim connect As Button = Find(Of Button)(join, "BtnConnect"), disconnect As Button = Find(Of Button)(join, "BtnDisconnect")
+                connect.PerformClick()
+                WaitFor(Function() disconnect.Visible, 20)
+                ' A click reaches the button only while its window is this thread's; a window that
+                ' the worker made would leave Click waiting for this thread for good.
+                Assert.False(disconnect.InvokeRequired)
+                Raise(disconnect, "OnClick")
+                WaitFor(Function() leaving.Task.IsCompleted, 10)
+                Assert.IsType(Of LogOffMessage)(leaving.Task.Result)
+                ' The dialog hides the button and, once its worker has ended, offers Connect again.
+                WaitFor(Function() Not disconnect.Visible AndAlso connect.Enabled, 10)
+                Assert.True(server.Wait(1000))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ChatLinesReachTheOtherSide()
         Using listener As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
             listener.Bind(New IPEndPoint(IPAddress.Loopback, 0))

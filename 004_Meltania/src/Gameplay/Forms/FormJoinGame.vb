@@ -31,7 +31,7 @@ Partial Friend Class FormJoinGame
 
     Private Sub SetVisibleDisconnect(ByVal inVisible As Boolean)
         Try
-            If BtnDisconnect.InvokeRequired Then 'calls a Delegate if control is not created in this thread (safe threading)
+            If Me.InvokeRequired Then 'calls a Delegate if the form is not created in this thread (safe threading); the hidden button has no window to ask yet
                 Dim myAsyncResult = Me.BeginInvoke(New SetVisibleDisconnectDelegate(AddressOf SetMyVisibleDisConnect), New Object() {inVisible})
                 Me.EndInvoke(myAsyncResult)
             Else
