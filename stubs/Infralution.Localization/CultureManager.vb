@@ -80,6 +80,18 @@ Public Class CultureManager
     End Sub
 
     ''' <summary>
+    ''' The culture and its parents, the invariant culture first.
+    ''' </summary>
+    Private Shared Function NeutralFirst(inCulture As CultureInfo) As List(Of CultureInfo)
+        Dim result As New List(Of CultureInfo)
+        Do
+            result.Insert(0, inCulture)
+            If inCulture.Equals(CultureInfo.InvariantCulture) Then Return result
+            inCulture = inCulture.Parent
+        Loop
+    End Function
+
+    ''' <summary>
     ''' Applies the "Name.Property" entries of the form's resources, its base forms' first, to
     ''' the form ("$this") and to its controls and menu items of that Name. Only the entries that
     ''' the new or the old culture's own resources hold are applied, with the new culture's value
@@ -95,20 +107,9 @@ Public Class CultureManager
             formType = formType.BaseType
         End While
         ' Neutral culture first, so the more specific cultures overwrite it.
-        Dim cultures As New List(Of CultureInfo)
-        Dim culture As CultureInfo = inCulture
-        Do
-            cultures.Insert(0, culture)
-            If culture.Equals(CultureInfo.InvariantCulture) Then Exit Do
-            culture = culture.Parent
-        Loop
+        Dim cultures As List(Of CultureInfo) = NeutralFirst(inCulture)
         ' The culture switched from: its own resources name entries to apply, but give no values.
-        Dim oldCultures As New List(Of CultureInfo)
-        culture = inOldCulture
-        While Not culture.Equals(CultureInfo.InvariantCulture)
-            oldCultures.Add(culture)
-            culture = culture.Parent
-        End While
+        Dim oldCultures As IEnumerable(Of CultureInfo) = NeutralFirst(inOldCulture).Except(cultures)
         For Each t As Type In types
             If t.Assembly.GetManifestResourceInfo(t.FullName & ".resources") Is Nothing Then Continue For
             Dim manager As New ComponentResourceManager(t)
