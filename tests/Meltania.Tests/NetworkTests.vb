@@ -32,6 +32,23 @@ Public Class NetworkTests
         Return New ServerRemoteTablePlayer(New ConnectedPlayer(inName, inSenderAndReceiver, 1000, Nothing), 0, Nothing)
     End Function
 
+    ''' <summary>The server's side of the handshake, as FormServerWaits makes it.</summary>
+    Private Shared Function Handshake(inLink As SenderAndReceiver) As HandshakeBuyInMessage
+        inLink.SendHandshakeIppMessage()
+        Dim buyIn As HandshakeBuyInMessage = inLink.ReceiveHandshakeBuyInMessage()
+        inLink.SendHandshakeWelcomeMessage(buyIn)
+        inLink.ReceiveAckOkMessage()
+        Return buyIn
+    End Function
+
+    ''' <summary>Shows the join dialog and connects it as Guest to the listener's port.</summary>
+    Private Shared Sub ConnectAsGuest(inJoin As FormJoinGame, inListener As Socket)
+        inJoin.Show()
+        Find(Of TextBox)(inJoin, "TxtPort").Text = CStr(DirectCast(inListener.LocalEndPoint, IPEndPoint).Port)
+        Find(Of TextBox)(inJoin, "TxtNameOfPlayer").Text = "Guest"
+        Find(Of Button)(inJoin, "BtnConnect").PerformClick()
+    End Sub
+
     Private Shared Function Names(inCards As Card()) As String
         Return String.Join(" ", inCards.Select(Function(c) c.Name))
     End Function
@@ -134,10 +151,7 @@ Public Class NetworkTests
             Dim server As Task(Of ServerRemoteTablePlayer) = Task.Run(
                 Function()
                     Dim link As New SenderAndReceiver(listener.Accept(), New Ipp20)
-                    link.SendHandshakeIppMessage()
-                    Dim buyIn As HandshakeBuyInMessage = link.ReceiveHandshakeBuyInMessage()
-                    link.SendHandshakeWelcomeMessage(buyIn)
-                    link.ReceiveAckOkMessage()
+                    Dim buyIn As HandshakeBuyInMessage = Handshake(link)
                     Dim guest As New ConnectedPlayer(buyIn.NameOfPlayer, link, 1000, Nothing)
                     guest.SendReceiveNewgameMessage(5, 10, 2)
                     guest.SendReceiveInfoMessage(New ConnectedPlayer("Host", Nothing, 1000, Nothing), 1000)
@@ -147,11 +161,8 @@ Public Class NetworkTests
                 End Function)
 
             Using join As New FormJoinGame
-                join.Show()
+                ConnectAsGuest(join, listener)
                 Assert.Equal("127.0.0.1", Find(Of TextBox)(join, "TxtIPAdress").Text)
-                Find(Of TextBox)(join, "TxtPort").Text = CStr(DirectCast(listener.LocalEndPoint, IPEndPoint).Port)
-                Find(Of TextBox)(join, "TxtNameOfPlayer").Text = "Guest"
-                Find(Of Button)(join, "BtnConnect").PerformClick()
                 ' The dialog's worker writes its log through this thread, so the loop runs it; the
                 ' worker has joined when both seats are listed.
                 Dim joined As IFormJoinGame = join
@@ -188,17 +199,12 @@ Public Class NetworkTests
                 Sub()
                     Dim link As New SenderAndReceiver(listener.Accept(), New Ipp20)
                     AddHandler link.IntermediateReceived, Sub(sender, e) leaving.TrySetResult(e.IntermediateRequestMessage)
-                    link.SendHandshakeIppMessage()
-                    link.SendHandshakeWelcomeMessage(link.ReceiveHandshakeBuyInMessage())
-                    link.ReceiveAckOkMessage()
+                    Handshake(link)
                 End Sub)
 
             Using join As New FormJoinGame
-                join.Show()
-                Find(Of TextBox)(join, "TxtPort").Text = CStr(DirectCast(listener.LocalEndPoint, IPEndPoint).Port)
-                Find(Of TextBox)(join, "TxtNameOfPlayer").Text = "Guest"
+                ConnectAsGuest(join, listener)
                 Dim connect As Button = Find(Of Button)(join, "BtnConnect"), disconnect As Button = Find(Of Button)(join, "BtnDisconnect")
-                connect.PerformClick()
                 WaitFor(Function() disconnect.Visible, 20)
                 ' A click reaches the button only while its window is this thread's; a window that
                 ' the worker made would leave Click waiting for this thread for good.
