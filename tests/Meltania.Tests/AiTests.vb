@@ -134,7 +134,7 @@ Public Class AiTests
             Next
             ' Six seats: the plug-ins' tables do not know ten players still in on the turn.
             table.DeactivateDoesNotPlayAtBegin(6)
-            Dim aiLog As TextBoxBase = Find(Of TextBoxBase)(DirectCast(GetType(TableLogic).GetField("_formDebugWindow", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(table), Form), "TxtDebug")
+            Dim aiLog As TextBoxBase = AiLogOf(table)
             RunTableStep(table, "InitGame")
             RunTableStep(table, "StartTheNextStage")
             For Each stage As StageOfHand In {StageOfHand.Preflop, StageOfHand.Flop, StageOfHand.Turn, StageOfHand.River}
@@ -159,6 +159,32 @@ Public Class AiTests
             Next
         End Using
     End Sub
+
+    <Fact>
+    Public Sub AiSwappedInDuringAHandDecidesFromTheSeatsPockets()
+        Using welcome As New FormWelcome, table As New OfflineTableLogic(10, 20, 1000, "Hero", New GameType(CashOrTounrey.Cashgame, Nothing, Nothing, Nothing, Nothing, 0, 0, NetworkType.Offline, False), New AiManager().AIs.First())
+            table.DeactivateDoesNotPlayAtBegin(6)
+            RunTableStep(table, "InitGame")
+            RunTableStep(table, "StartTheNextStage")
+            ' After the deal, Table → AI → OK gives ExpertOne to every seat but the one acting.
+            Dim acting As TablePlayer = table.CurrentHandState.GetCurrentPlayer
+            Dim expertOne As Ai = table.AiManager.AIs.First(Function(a) a.Name = "AiExpertOne")
+            table.OfflinePlayersManager.ChangeAiForPlayers(Enumerable.Range(1, 9).Select(Function(seat) If(seat = acting.SeatNumber, Nothing, expertOne)).ToArray(), table.AiManager)
+            Dim swapped As TablePlayer = acting
+            Do
+                swapped.DoDecisionReady(New DecisionCall(Nothing, swapped))
+                swapped = swapped.DoTheDecision
+            Loop While swapped.SeatNumber = 0
+            Dim decision As Decision = DirectCast(swapped, OfflineAiTablePlayer).UsedKi.MakeDecision({50, 5, 45}, -1)
+            Assert.Same(swapped, decision.ConcernedPlayer)
+            ' ExpertOne notes the pockets it decides from, and the log line ends with them.
+            Assert.EndsWith(" " & swapped.GetPocket(0).Name & " " & swapped.GetPocket(1).Name, AiLogOf(table).Text.TrimEnd())
+        End Using
+    End Sub
+
+    Private Shared Function AiLogOf(inTable As TableLogic) As TextBoxBase
+        Return Find(Of TextBoxBase)(DirectCast(GetType(TableLogic).GetField("_formDebugWindow", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(inTable), Form), "TxtDebug")
+    End Function
 
     ''' <summary>
     ''' Runs one step of the table's own game loop (what its worker thread would do).

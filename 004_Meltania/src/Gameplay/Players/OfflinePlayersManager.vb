@@ -179,6 +179,9 @@ Namespace Gameplay.Players
                         End If
                         myAiPlayer.UsedKi = inAiManager.GetAiFromFileName(inChangedData(myCurrentPos - 1).FileLocation)
                     End If
+                    ' Through SetPocket the new Ai gets the seat's pockets and hole rank of the hand
+                    ' in play, as the deal gives them.
+                    myAiPlayer.SetPockets(myAiPlayer.GetPockets)
                 Next myAi
             End SyncLock
         End Sub
