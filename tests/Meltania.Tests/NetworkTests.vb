@@ -1,5 +1,6 @@
 Imports System.Net
 Imports System.Net.Sockets
+Imports System.Reflection
 Imports System.Threading
 Imports System.Threading.Tasks
 Imports Meltania.Common
@@ -7,6 +8,7 @@ Imports Meltania.Enums
 Imports Meltania.Exceptions
 Imports Meltania.Gameplay
 Imports Meltania.Gameplay.Decisions
+Imports Meltania.Gameplay.EventArguments
 Imports Meltania.Gameplay.Forms
 Imports Meltania.Gameplay.OnlineMessages
 Imports Meltania.Gameplay.Players
@@ -48,6 +50,21 @@ Public Class NetworkTests
         Find(Of TextBox)(inJoin, "TxtNameOfPlayer").Text = "Guest"
         Find(Of Button)(inJoin, "BtnConnect").PerformClick()
     End Sub
+
+    ''' <summary>
+    ''' The server's and the client's end of a loopback connection. Built off the test thread, so
+    ''' their receive loops do not wait for a message pump.
+    ''' </summary>
+    Private Shared Function Connection() As (Server As SenderAndReceiver, Client As SenderAndReceiver)
+        Using listener As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+            listener.Bind(New IPEndPoint(IPAddress.Loopback, 0))
+            listener.Listen(1)
+            Dim clientSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+            clientSocket.Connect(listener.LocalEndPoint)
+            Return (Task.Run(Function() New SenderAndReceiver(listener.Accept(), New Ipp20)).Result,
+                    Task.Run(Function() New SenderAndReceiver(clientSocket, New Ipp20)).Result)
+        End Using
+    End Function
 
     Private Shared Function Names(inCards As Card()) As String
         Return String.Join(" ", inCards.Select(Function(c) c.Name))
@@ -221,34 +238,45 @@ Public Class NetworkTests
 
     <Fact>
     Public Sub ChatLinesReachTheOtherSide()
-        Using listener As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
-            listener.Bind(New IPEndPoint(IPAddress.Loopback, 0))
-            listener.Listen(1)
-            Dim clientSocket As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
-            clientSocket.Connect(listener.LocalEndPoint)
-            ' Built off the test thread, so their receive loops do not wait for a message pump.
-            Dim server As SenderAndReceiver = Task.Run(Function() New SenderAndReceiver(listener.Accept(), New Ipp20)).Result
-            Dim client As SenderAndReceiver = Task.Run(Function() New SenderAndReceiver(clientSocket, New Ipp20)).Result
-            Dim serverSide As New ChatCatcher, clientSide As New ChatCatcher
-            AddHandler server.IntermediateReceived, Sub(sender, e) e.IntermediateRequestMessage.Execute(serverSide, Nothing)
-            AddHandler client.IntermediateReceived, Sub(sender, e) e.IntermediateRequestMessage.Execute(clientSide, Nothing)
+        Dim link = Connection()
+        Dim server As SenderAndReceiver = link.Server, client As SenderAndReceiver = link.Client
+        Dim serverSide As New ChatCatcher, clientSide As New ChatCatcher
+        AddHandler server.IntermediateReceived, Sub(sender, e) e.IntermediateRequestMessage.Execute(serverSide, Nothing)
+        AddHandler client.IntermediateReceived, Sub(sender, e) e.IntermediateRequestMessage.Execute(clientSide, Nothing)
 
-            ' Client to server: CHAT, answered with OK CHAT.
-            client.SendChatMessage("good luck all")
-            client.ReceiveChatOkMessage()
-            Dim line As String = Nothing
-            Assert.True(serverSide.Lines.TryTake(line, 5000))
-            Assert.Equal("good luck all", line)
+        ' Client to server: CHAT, answered with OK CHAT.
+        client.SendChatMessage("good luck all")
+        client.ReceiveChatOkMessage()
+        Dim line As String = Nothing
+        Assert.True(serverSide.Lines.TryTake(line, 5000))
+        Assert.Equal("good luck all", line)
 
-            ' Server to client: FROM name CHAT, spread as the server spreads it to every client.
-            Call New SpreadIntermediateInformation(Seat("Guest", server), New ChatOkMessage,
-                Protocol.MakeChatFromMessageString(Seat("Host"), "thanks, you too"), False).SpreadMe()
-            Assert.True(clientSide.Lines.TryTake(line, 5000))
-            Assert.Equal("Host: thanks, you too", line)
+        ' Server to client: FROM name CHAT, spread as the server spreads it to every client.
+        Call New SpreadIntermediateInformation(Seat("Guest", server), New ChatOkMessage,
+            Protocol.MakeChatFromMessageString(Seat("Host"), "thanks, you too"), False).SpreadMe()
+        Assert.True(clientSide.Lines.TryTake(line, 5000))
+        Assert.Equal("Host: thanks, you too", line)
 
-            client.ShutMeDown(ShutDownReason.ManualStopException)
-            server.ShutMeDown(ShutDownReason.ManualStopException)
+        client.ShutMeDown(ShutDownReason.ManualStopException)
+        server.ShutMeDown(ShutDownReason.ManualStopException)
+    End Sub
+
+    <Fact>
+    Public Sub CountdownShownFromTheGameThreadBelongsToTheTable()
+        Dim link = Connection()
+        ' The guest's table; its game waits for the host to deal.
+        Using welcome As New FormWelcome, table As New FormClientTable(5, 10, {New ConnectedPlayer("Guest", link.Client, 1000, Nothing), New ConnectedPlayer("Host", Nothing, 1000, Nothing)}, New GameType(CashOrTounrey.Cashgame, Nothing, Nothing, Nothing, Nothing, 0, 0, NetworkType.Online, False))
+            table.Show()
+            ' The game thread shows the host's countdown through the table logic's event, as his turn does.
+            Dim shown As Task = Task.Run(Sub() GetType(TableLogic).GetMethod("OnSetCountDownProgressVisible", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(table.TableLogic, {Nothing, New PlayerBooleanEventArgs(1, True)}))
+            WaitFor(Function() shown.IsCompleted, 10)
+            Dim bar As ProgressBar = Find(Of ProgressBar)(table, "PrgCountdown1")
+            Assert.True(bar.Visible)
+            Assert.False(bar.InvokeRequired)
+            table.Close()
+            WaitFor(Function() table.IsDisposed, 10)
         End Using
+        link.Server.ShutMeDown(ShutDownReason.ManualStopException)
     End Sub
 
 End Class

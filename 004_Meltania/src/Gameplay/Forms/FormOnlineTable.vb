@@ -331,7 +331,7 @@ Partial Friend Class FormOnlineTable
     ''' </summary>
     Protected Overridable Sub OnSetCountDownProgressVisible(ByVal sender As Object,
                                                             ByVal e As PlayerBooleanEventArgs)
-        If Me._countDownProgressBars(e.PlayerNr).InvokeRequired Then
+        If Me.InvokeRequired Then
             Dim d As New SetCountDownProgressVisibleDelegate(AddressOf SetMyCountDownProgressVisible)
             Dim ar = BeginInvoke(d, e.ChangedBoolean, Me._countDownProgressBars(e.PlayerNr))
             EndInvoke(ar)
@@ -355,7 +355,7 @@ Partial Friend Class FormOnlineTable
     ''' </summary>
     Protected Overridable Sub OnSetCountDownProgressValue(ByVal sender As Object,
                                                           ByVal e As PlayerIntegerChangedEventArgs)
-        If Me._countDownProgressBars(e.PlayerNr).InvokeRequired Then
+        If Me.InvokeRequired Then
             Dim d As New SetCountDownProgressValueDelegate(AddressOf SetMyCountDownProgressValue)
             Dim ar = BeginInvoke(d, e.ChangedInteger, Me._countDownProgressBars(e.PlayerNr))
             EndInvoke(ar)
