@@ -68,7 +68,7 @@ Public Class TableToolsTests
         File.Delete(optionsFile)
         ' The file dialogs open in the user's settings folder; make it as the calculator does for a
         ' user, so Mono does not fall back to a folder an earlier run remembered.
-        Directory.CreateDirectory(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "MeltaNia Poker Suite"))
+        Directory.CreateDirectory(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), AppDataDir))
         Using welcome As New FormWelcome, first As New OfflineTableLogic(10, 20, 1000, "Hero", CashGame(), Nothing)
             Dim options As FormOfflineOptions = DirectCast(first.TableFormOptions, FormOfflineOptions)
             options.Show()
