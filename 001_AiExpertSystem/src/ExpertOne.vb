@@ -4738,7 +4738,7 @@ Public Class ExpertOne
             End If
 
             ' Passes dd plus the owed amount, the same sum tested against the stack just above.
-            Raise(dd + CurrentHandState.GetCurrentPlayer.GetOwesPotts)
+            Return Raise(dd + CurrentHandState.GetCurrentPlayer.GetOwesPotts)
             'Hand has good rank
 
         End If
