@@ -4210,7 +4210,7 @@ MyHandPos.ToString)
                                 Else
                                     Return CheckOrCall
                                 End If
-                            Case 4, 5, 6, 7, 8, 9
+                            Case 4, 5, 6, 7, 8, 9, 10
                                 Return CheckOrCall
                             Case Else
                                 Throw New Exception(MethodInfo.GetCurrentMethod.DeclaringType.Name & " opps:" & CurrentHandState.GetNumberOfPlayers.ToString)
@@ -4233,7 +4233,7 @@ MyHandPos.ToString)
                                     Return CheckOrCall
                                 End If
 
-                            Case 3, 4, 5, 6, 7, 8, 9
+                            Case 3, 4, 5, 6, 7, 8, 9, 10
                                 Return CheckOrCall
                             Case Else
                                 Throw New Exception(MethodInfo.GetCurrentMethod.DeclaringType.Name & " opps:" & CurrentHandState.GetNumberOfPlayers.ToString)
@@ -4282,10 +4282,10 @@ MyHandPos.ToString)
 
                 OnePairCheckResult = DoPairCheck()
                 Select Case OnePairCheckResult.WhichPair
-                    ' When owing, WhichPair 3 always calls. Rows 5 and 12 always fold, and 4
+                    ' When owing, WhichPair 2 and 3 always call. Rows 5 and 12 always fold, and 4
                     ' calls outright against a single opponent. The other rows call only on
                     ' the draw test.
-                    Case 3
+                    Case 2, 3
                         '//Narsten met handen o.a. 55 (TP)
                         Return CheckOrCall
 
