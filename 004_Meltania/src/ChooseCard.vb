@@ -766,6 +766,8 @@ Public Class ChooseCard
         ' -2 marks "nothing picked since the dialog was shown", as distinct from -1 for the card
         ' back and 0 to 51 for a real card.
         cardselected = -2
+        btnSelect.Enabled = False
+        lblCardName.Text = ""
 
         'Graphikkarte setzen
         pctResultcard.Image = My.Resources.Sprache.ChooseCard
