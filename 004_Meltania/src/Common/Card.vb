@@ -358,10 +358,10 @@ Namespace Common
     ''' Returns an image of the card.
     ''' </summary>
     Private Shared Function GetCardImage(ByVal inCardNr As Integer) As Image
-        ' Only -1 (the card back) and 0 to 51 have images. Any other value, -2 included, throws
-        ' InvalidCardException.
+        ' Only -2 and -1 (both shown as the card back) and 0 to 51 have images. Any other value
+        ' throws InvalidCardException.
         Select Case inCardNr
-            Case -1
+            Case -2, -1
                 Return My.Resources.back
                 'Heart
             Case 0
