@@ -167,9 +167,9 @@ Friend Class CardPictureBox
             Dim myDots(3) As PointF
             Select Case My.Application.UICulture.TwoLetterISOLanguageName
                 Case "de"
-                    xStart = 0 : xEnd = 300
+                    xStart = 0 : xEnd = 261
                 Case Else
-                    xStart = 0 : xEnd = 300
+                    xStart = 0 : xEnd = 261
             End Select
             myDots(0) = New PointF(xStart, 153)
             myDots(1) = New PointF(xEnd, 153)
@@ -187,7 +187,7 @@ Friend Class CardPictureBox
                 Case "de"
                     xStart = 6 : YPos = 177 : FontHeight = 27 : fStyle = FontStyle.Bold
                 Case Else
-                    xStart = 13 : YPos = 58 : FontHeight = 12 : fStyle = FontStyle.Bold
+                    xStart = 6 : YPos = 177 : FontHeight = 27 : fStyle = FontStyle.Bold
             End Select
             Using myFont As New Font("Arial", FontHeight, fStyle)
                 G.DrawString(My.Resources.Sprache.strCardAussetzen, myFont, Brushes.Black, xStart, YPos)
@@ -532,12 +532,13 @@ Friend Class CardPictureBox
         Dim newBMP As New Bitmap(261, 379, Imaging.PixelFormat.Format32bppArgb)
 
         Using G As Graphics = Graphics.FromImage(newBMP)
-            Dim myImageAttributes As Imaging.ImageAttributes = New Imaging.ImageAttributes()
+            Using myImageAttributes As Imaging.ImageAttributes = New Imaging.ImageAttributes()
 
-            myImageAttributes.SetColorMatrix(myMatrix)
-            ' The source rectangle is in pixels, so a larger input is cropped to its top-left
-            ' 261x379 instead of being scaled as the overlay methods do.
-            G.DrawImage(inImage, New Rectangle(0, 0, 261, 379), 0, 0, 261, 379, GraphicsUnit.Pixel, myImageAttributes)
+                myImageAttributes.SetColorMatrix(myMatrix)
+                ' The source rectangle is in pixels, so a larger input is cropped to its top-left
+                ' 261x379 instead of being scaled as the overlay methods do.
+                G.DrawImage(inImage, New Rectangle(0, 0, 261, 379), 0, 0, 261, 379, GraphicsUnit.Pixel, myImageAttributes)
+            End Using
 
         End Using
         Image = newBMP
