@@ -4,6 +4,11 @@ Namespace Common
 ''' GetResourcesIntoArray must have filled all six first.
 ''' </summary>
 Module SoundModul
+    ' Buffer of the sound currently handed to the player, kept fixed in memory while it plays.
+    Private PinnedSound As Runtime.InteropServices.GCHandle
+    ' Tables play on their own threads, so only one of them at a time swaps PinnedSound.
+    Private ReadOnly PinnedSoundLock As New Object
+
     Friend Sub PlaySoundKartenGeben(inNrKarten As Integer, inSoundOn As Boolean, inOptMessageBoxFrequency As Enums.MessageFrequency)
         Dim i As Integer
         If Not inSoundOn Then
@@ -23,7 +28,7 @@ Module SoundModul
         Try
             ' With zero cards only the bare header is played. The loops below then add no clips.
             If inNrKarten = 0 Then
-                Call SafeNativeMethods.PLaySound(Soundheader, IntPtr.Zero, 7)
+                Call PlayPinned(Soundheader)
             End If
         Catch ex As Exception
             ' Sounds are disabled and the user told only when messages are enabled. Otherwise the
@@ -67,7 +72,7 @@ Module SoundModul
         Next
 
         Try
-            Call SafeNativeMethods.PLaySound(Soundmischbyte, IntPtr.Zero, 7)
+            Call PlayPinned(Soundmischbyte)
         Catch ex As Exception
             If inOptMessageBoxFrequency > 0 Then
                 SoundsGesperrt = True
@@ -124,7 +129,7 @@ Module SoundModul
         Next
 
         Try
-            Call SafeNativeMethods.PLaySound(Soundmischbyte, IntPtr.Zero, 7)
+            Call PlayPinned(Soundmischbyte)
         Catch ex As Exception
             If inOptMessageBoxFrequency > 0 Then
                 SoundsGesperrt = True
@@ -200,5 +205,24 @@ Module SoundModul
         Return True
 
     End Function
+
+    ' Starts asynchronous playback of inSound and keeps it fixed in memory until the next sound
+    ' replaces it; the previously kept buffer is then released.
+    Private Sub PlayPinned(inSound As Byte())
+        SyncLock PinnedSoundLock
+            Dim neu As Runtime.InteropServices.GCHandle = Runtime.InteropServices.GCHandle.Alloc(inSound, Runtime.InteropServices.GCHandleType.Pinned)
+            Try
+                Call SafeNativeMethods.PLaySound(inSound, IntPtr.Zero, 7)
+            Catch
+                neu.Free()
+                Throw
+            End Try
+            Dim alt As Runtime.InteropServices.GCHandle = PinnedSound
+            PinnedSound = neu
+            If alt.IsAllocated Then
+                alt.Free()
+            End If
+        End SyncLock
+    End Sub
 End Module
 End Namespace
