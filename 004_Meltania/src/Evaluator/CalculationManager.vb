@@ -417,11 +417,11 @@ Friend Class CalculationManager
                 mod1 = difference Mod Convert.ToUInt64(ThreadsStarted, System.Globalization.CultureInfo.InvariantCulture)
                 difference \= Convert.ToUInt64(ThreadsStarted, System.Globalization.CultureInfo.InvariantCulture)
 
-                difference += mod1
+                difference += Math.Min(mod1, 1UL)
 
                 For i As Integer = 1 To ThreadsStarted - 1
-                    _calculations(i).NeededCalculationsPerThread = _calculations(i - 1).NeededCalculationsPerThread -
-                                                                   difference
+                    _calculations(i).NeededCalculationsPerThread = If(_calculations(i - 1).NeededCalculationsPerThread > difference,
+                                                                      _calculations(i - 1).NeededCalculationsPerThread - difference, 1UL)
                 Next
 
                 ' Whatever the rounding left out goes to worker 0, so the shares add up to
@@ -438,7 +438,7 @@ Friend Class CalculationManager
                 '    forward-calculation
                 For i As Integer = ThreadsStarted To 1 Step -1
                     ' Each worker starts where the previous one ends. In the example above the
-                    ' offsets are 0, 267, 520 and 763.
+                    ' offsets are 0, 264, 518 and 763.
                     Dim forwardIterations As ULong = 0
 
                     For k As Integer = 0 To i - 1
