@@ -99,12 +99,13 @@ Friend Class FormDeadCards
     End Sub
 
     ''' <summary>
-    ''' The committed slots and pictures are left alone, and Shown refills the working slots from
-    ''' the committed ones.
+    ''' The committed slots are cleared along with the working slots, the pictures are left alone,
+    ''' and Shown refills the working slots from the committed ones.
     ''' </summary>
     Friend Sub ClearAllDeadCardsAndCurrentDeck()
         For number As Integer = 0 To 9
             _tempDeadCards(number) = New Card(-1)
+            _deadCards(number) = New Card(-1)
         Next
         _chosenDeadCardDeck.ClearAllCards()
     End Sub
