@@ -590,7 +590,7 @@ Partial Friend Class FormEvaluator
             Next m
             ' Reached only when every menu node matched. Only the first matching showdown is
             ' removed.
-            If m = menuNodes.Count Then 'ist wirklich zu löschender showdown gefunden
+            If m = menuNodes.Count AndAlso menuNodes.Count = menuNames.Count Then 'ist wirklich zu löschender showdown gefunden
                 doc.DocumentElement.RemoveChild(showdownNode)
                 Exit For
             End If
