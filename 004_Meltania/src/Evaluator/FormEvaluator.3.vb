@@ -36,12 +36,12 @@ Partial Class FormEvaluator
         Dim showdownSchemaPath As String = Path.Combine(appPath, XsdFileName)
         If Not File.Exists(showdownSchemaPath) Then
             ' Files are copied only when missing, so the user's saved showdowns are never replaced
-            ' by the shipped ones. The source is resolved against the working directory.
-            File.Copy(XsdFileName, showdownSchemaPath, True)
+            ' by the shipped ones. The source is resolved against the program folder.
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, XsdFileName), showdownSchemaPath, True)
         End If
         Dim showdownsPath As String = Path.Combine(appPath, XmlFileName)
         If Not File.Exists(showdownsPath) Then
-            File.Copy(XmlFileName, showdownsPath, True)
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, XmlFileName), showdownsPath, True)
         End If
         Return appPath
     End Function
@@ -69,13 +69,14 @@ Partial Class FormEvaluator
         ' earlier load.
         Dim documentPath As String = Path.Combine(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "MeltaNia Poker Suite"), XmlFileName)
         Try
-            Dim outPutStream As New FileStream(documentPath, FileMode.OpenOrCreate, FileAccess.Write, FileShare.None)
+            Using outPutStream As New FileStream(documentPath, FileMode.OpenOrCreate, FileAccess.Write, FileShare.None)
 
-            'truncate existing file
-            outPutStream.SetLength(0)
+                'truncate existing file
+                outPutStream.SetLength(0)
 
-            inDoc.Save(outPutStream)
-            outPutStream.Close()
+                inDoc.Save(outPutStream)
+                outPutStream.Close()
+            End Using
 
         Catch ex As FileNotFoundException
             ShowMsgBox(ex.Message, False)
@@ -100,12 +101,13 @@ Partial Class FormEvaluator
         Dim xs As XmlSchema
         Dim rs As XmlReaderSettings
         Dim rdr As XmlReader
-        ' Only German and English are paired. Any UI language other than German takes German as
-        ' the other language.
+        ' Only German and English are paired. Any UI language other than German reads the English
+        ' names and takes German as the other language.
         Dim currentLangTag As String = My.Application.UICulture.TwoLetterISOLanguageName
         If currentLangTag = "de" Then
             tmpOtherLang = "en"
         Else
+            currentLangTag = "en"
             tmpOtherLang = "de"
         End If
         ' Anything left in this menu goes, so it holds only what the file gives.
@@ -155,10 +157,12 @@ Partial Class FormEvaluator
             ' Parse the file and validate each of the nodes.
             Do While rdr.Read()
                 If _xmlParseErrorOccured Then
+                    rdr.Close()
                     Return False
                 End If
             Loop
         Catch ex As XmlException
+            rdr.Close()
             ShowMsgBox(ex.Message, False)
             Return False
         End Try
@@ -196,7 +200,7 @@ Partial Class FormEvaluator
 
             For counter = 0 To items.Count - 1
                 Dim item As XmlNode = items.Item(counter)
-                Dim nameInCurrentLang As String = item.Attributes.GetNamedItem(My.Application.UICulture.TwoLetterISOLanguageName).Value
+                Dim nameInCurrentLang As String = item.Attributes.GetNamedItem(currentLangTag).Value
                 Dim nameInOtherLang As String = item.Attributes.GetNamedItem(tmpOtherLang).Value
                 If counter = 0 Then
                     'the highest showdown item, so here both menues are in one level
