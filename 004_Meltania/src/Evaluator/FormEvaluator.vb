@@ -204,6 +204,11 @@ Partial Friend Class FormEvaluator
     End Sub
 
     Private Sub StartSimulation()
+        ' An empty, negative, non-numeric or too large count starts no calculation.
+        Dim iterations As ULong
+        If Not ULong.TryParse(TxtIterations.Text.Trim(), NumberStyles.Integer, CultureInfo.InvariantCulture, iterations) Then
+            Return
+        End If
         ResetResultLabels()
         Update()
         LblEnd.Text = TxtIterations.Text.Trim()
@@ -211,8 +216,8 @@ Partial Friend Class FormEvaluator
         LblTimeNeeded.Visible = True
         LblEnd.Visible = True
         EnDisableButtons(False)
-        ' Convert.ToUInt64 throws when the text is empty, negative, not a number or too large.
-        _calculationManager = New CalculationManager(_nrPlayers, _bridge, _evalPlayers, _cardDeck, True, StandardToolStripMenuItem.Checked, Me, FormWelcome.HugeArray, 4, Convert.ToUInt64(TxtIterations.Text.Trim(), CultureInfo.InvariantCulture))
+        ' The count was parsed at the start of this method.
+        _calculationManager = New CalculationManager(_nrPlayers, _bridge, _evalPlayers, _cardDeck, True, StandardToolStripMenuItem.Checked, Me, FormWelcome.HugeArray, 4, iterations)
         _calculationManager.BeginCalculationForAllThreads()
     End Sub
 
