@@ -128,7 +128,7 @@ Friend Class HugeArray
         If File.Exists(_pathToHugeFile) Then
             Try
                 File.Delete(_pathToHugeFile)
-            Catch ex As IOException
+            Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
                 ShowMsgBox(Sprache.strCouldntDeleteFile, False)
                 Return False
             End Try
@@ -150,7 +150,7 @@ Friend Class HugeArray
                 End If
                 bw.Write(Convert.ToInt32(_hr(index)))
             Next
-        Catch ex As Exception When TypeOf ex Is FileNotFoundException OrElse TypeOf ex Is IOException OrElse TypeOf ex Is SecurityException
+        Catch ex As Exception When TypeOf ex Is FileNotFoundException OrElse TypeOf ex Is IOException OrElse TypeOf ex Is SecurityException OrElse TypeOf ex Is UnauthorizedAccessException
             'most likely folder is readonly
             ShowMsgBox(Sprache.strCouldntCreateFile, False)
             Return False
@@ -220,7 +220,7 @@ Friend Class HugeArray
         Dim dateinput As BinaryReader
         Try
             ' An open failure returns False without any message.
-            dateinput = New BinaryReader(File.Open(Me._pathToHugeFile, FileMode.Open))
+            dateinput = New BinaryReader(File.Open(Me._pathToHugeFile, FileMode.Open, FileAccess.Read))
         Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is FileNotFoundException OrElse TypeOf ex Is ArgumentException
             Return False
         End Try
@@ -242,9 +242,10 @@ Friend Class HugeArray
                 j += 1
             Loop
         Catch exEOS As EndOfStreamException
-            ' A file shorter than the table ends here; the message is shown and the function still
-            ' returns True.
+            ' A file shorter than the table ends here; the message is shown and the function
+            ' returns False.
             ShowMsgBox(exEOS.Message, False)
+            Return False
         Finally
             dateinput.Close()
         End Try
