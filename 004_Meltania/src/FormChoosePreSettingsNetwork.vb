@@ -372,7 +372,7 @@ Friend Class FormChoosePreSettingsNetwork
         _bigBlindsTable.Add(Convert.ToInt32(txtAddBB.Text.Trim(), CultureInfo.InvariantCulture))
         rtxtBig.Text += txtAddBB.Text.Trim + Environment.NewLine
 
-        Dim averageRaise As Double = 0.5
+        Dim averageRaise As Double = 2
         'Falls bereits eingegebene Werte falsch sind
         If _bigBlindsTable(0) <> -1 And _smallBlindsTable(0) <> -1 Then
             ' VB "/" on integers yields a Double, so the ratio keeps fractions: 100 over 50 gives
