@@ -177,14 +177,19 @@ Friend Class AiManager
     End Sub
 
     Friend Sub ShutMeDown()
-        ' The first unload that throws ends the loop, so any later domains stay loaded and the
-        ' exception is discarded.
-        Try
-            For Each domain As AppDomain In _domains
+        ' Every domain is unloaded even when one unload throws; the first exception is passed
+        ' on to the caller after the loop.
+        Dim firstError As Exception = Nothing
+        For Each domain As AppDomain In _domains
+            Try
                 AppDomain.Unload(domain)
-            Next
-        Catch ex As Exception
-        End Try
+            Catch ex As Exception
+                If firstError Is Nothing Then firstError = ex
+            End Try
+        Next
+        If firstError IsNot Nothing Then
+            Throw firstError
+        End If
     End Sub
 
     Friend ReadOnly Property NumberDifferentAis As Integer
