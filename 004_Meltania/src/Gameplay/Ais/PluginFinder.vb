@@ -89,8 +89,8 @@ Public Class PluginFinder
 
         For Each file As String In Directory.GetFiles(Path.GetFullPath(inPluginPath), "*.dll")
             ' A "*.dll" search pattern can also match longer extensions. This ordinal,
-            ' case-sensitive check keeps only names that end exactly in ".dll".
-            If (file.Substring(Math.Max(0, file.Length - 4)).Equals(".dll")) Then
+            ' case-insensitive check keeps only names that end exactly in ".dll".
+            If (file.Substring(Math.Max(0, file.Length - 4)).Equals(".dll", StringComparison.OrdinalIgnoreCase)) Then
                 Try
                     Dim assembly__1 As Assembly = Assembly.LoadFrom(file)
                     For Each t As Type In assembly__1.GetExportedTypes()
@@ -122,7 +122,7 @@ Public Class PluginFinder
         Dim pluginType As Type = _
             Assembly.GetExecutingAssembly().GetType(GetType(Ai).FullName)
 
-        If (inPlugin.Substring(Math.Max(0, inPlugin.Length - 4)).Equals(".dll")) Then
+        If (inPlugin.Substring(Math.Max(0, inPlugin.Length - 4)).Equals(".dll", StringComparison.OrdinalIgnoreCase)) Then
             Try
                 Dim assembly__1 As Assembly = Assembly.LoadFrom(inPlugin)
                 For Each t As Type In assembly__1.GetExportedTypes()
