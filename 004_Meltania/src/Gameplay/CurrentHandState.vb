@@ -329,10 +329,14 @@ Public NotInheritable Class CurrentHandState
                 _dealer = inFormOptions.NewDealer
                 inFormOptions.NewDealer = Nothing
             Else
-                Do
-                    randomNumberGeneratorObject = System.Security.Cryptography.RandomNumberGenerator.Create()
-                    randomNumberGeneratorObject.GetBytes(numbers)
-                Loop While (numbers(0) >= _numberOfPlayers)
+                randomNumberGeneratorObject = System.Security.Cryptography.RandomNumberGenerator.Create()
+                Try
+                    Do
+                        randomNumberGeneratorObject.GetBytes(numbers)
+                    Loop While (numbers(0) >= _numberOfPlayers)
+                Finally
+                    randomNumberGeneratorObject.Dispose()
+                End Try
                 _dealer = _tableLogic.TablePlayersManager.Players(numbers(0))
             End If
             _dealer.SetDealerImage(True)
