@@ -10,6 +10,11 @@ Friend Class DetailPictureBox
     ''' </summary>
     Private _percentages As Single()
 
+    ''' <summary>
+    ''' The bitmap last created by WriteMyPercentageString, released when replaced.
+    ''' </summary>
+    Private _percentageBitmap As Bitmap
+
     Public Sub New()
         Dock = DockStyle.Fill
         BackColor = Color.FromArgb(211, 211, 211)
@@ -59,6 +64,8 @@ Friend Class DetailPictureBox
         Using objGraphics As Graphics = Graphics.FromImage(objBitmap)
             objGraphics.DrawImage(My.Resources.gray, 0, 0, img_Width, img_Height)
             Image = objBitmap
+            If _percentageBitmap IsNot Nothing Then _percentageBitmap.Dispose()
+            _percentageBitmap = objBitmap
             'print WIN TIE LOSS in picture box
             Dim fontSize As Integer
             Dim fs As FontStyle
