@@ -567,7 +567,7 @@ Friend Class FormChoosePreSettings
 
         'if big blinds one number higher than small blinds list, add small blind
 
-        Dim factor = 0.5
+        Dim factor = 2.0
         'have to save factor - bug with new numbers
         If Not _bigBlindsTable(0) = -1 And Not _smallBlindsTable(0) = -1 _
             Then factor = _bigBlindsTable(0) / _smallBlindsTable(0)
@@ -1531,6 +1531,8 @@ Friend Class FormChoosePreSettings
 
             'at least nothing failed until now
 
+            Dim previousAppdomain = _chosenAppdomain
+
             _chosenAppdomain = Ais.AiManager.CreateSandboxDomain("Sandbox Domain",
                                                                  Application.StartupPath, startPath)
 
@@ -1540,6 +1542,8 @@ Friend Class FormChoosePreSettings
                 locator.AssemblyName, locator.TypeName) 'And the domain is housing the object
 
             _chosenAi = CType(chosenAi, Ais.Ai)
+
+            If previousAppdomain IsNot Nothing Then AppDomain.Unload(previousAppdomain)
 
             _chosenAi.FileLocation = locator.FileLocation
             _chosenAi.IndexInList = locator.FoundIndex
