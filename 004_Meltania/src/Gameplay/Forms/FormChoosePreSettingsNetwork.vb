@@ -127,6 +127,7 @@ Friend Class FormChoosePreSettingsNetwork
         ' that player about everyone, itself and index 0 included.
         Dim connectedPlayers As List(Of ConnectedPlayer) = _serverWaits.ConnectedPlayers
 
+        Try
         'Send newgame
         connectedPlayers(idOfPlayer).SendReceiveNewgameMessage(SmallBlind, BigBlind, _numberOfPlayers)
 
@@ -136,8 +137,10 @@ Friend Class FormChoosePreSettingsNetwork
             connectedPlayers(idOfPlayer).SendReceiveInfoMessage(connectedPlayers(i), NewStackSize)
         Next
 
+        Finally
         'Release thread
         _spreadSemaphore.Release()
+        End Try
 
     End Sub
 
