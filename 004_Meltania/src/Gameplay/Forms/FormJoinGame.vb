@@ -66,6 +66,9 @@ Partial Friend Class FormJoinGame
 
     Private Sub btnConnect_Click(sender As Object, e As EventArgs) Handles BtnConnect.Click
         BtnConnect.Enabled = False
+        _ipText = TxtIPAdress.Text
+        _portText = TxtPort.Text
+        _useAi = ChkAI.Checked
         _connectBackGroundWorker.RunWorkerAsync()
     End Sub
 
@@ -82,19 +85,22 @@ Partial Friend Class FormJoinGame
     Private _senderAndReceiver As SenderAndReceiver
     Private _chosenAi As Ai
     Private _chosenAppdomain As AppDomain
+    Private _ipText As String
+    Private _portText As String
+    Private _useAi As Boolean
 
     Private Sub Connect(ByVal sender As Object, ByVal e As DoWorkEventArgs)
         AddToLog(strConnecting)
         'try parsing the ip-address
         Dim destinationIpAddress As IPAddress
         Try
-            destinationIpAddress = IPAddress.Parse(TxtIPAdress.Text)
+            destinationIpAddress = IPAddress.Parse(_ipText.Trim)
         Catch ex As FormatException
             e.Cancel = True
             AddToLog(strInvalidIPAddress)
             Exit Sub
         End Try
-        Dim destinationPort = Convert.ToInt32(TxtPort.Text, CultureInfo.InvariantCulture)
+        Dim destinationPort = Convert.ToInt32(_portText, CultureInfo.InvariantCulture)
         Dim destination As New IPEndPoint(destinationIpAddress, destinationPort) 'create a new EndPoint object with the informations from the textboxes
         'create the socket and connect to host
         Dim myOwnSocket = New Socket(destination.AddressFamily, SocketType.Stream, ProtocolType.Tcp)
@@ -108,6 +114,7 @@ Partial Friend Class FormJoinGame
                                    TypeOf ex Is System.Security.SecurityException OrElse _
                                    TypeOf ex Is InvalidOperationException
             AddToLog(ex.Message)
+            myOwnSocket.Close()
             e.Cancel = True
             Exit Sub
         End Try
@@ -229,7 +236,7 @@ Partial Friend Class FormJoinGame
                 e.Cancel = True
                 Exit Sub
             End Try
-            If ChkAI.Checked Then
+            If _useAi Then
                 onlinePlayers.Add(New ConnectedPlayer(receivedPlayerInfoMessage.NameOfPlayer, _senderAndReceiver, receivedPlayerInfoMessage.BuyIn, _chosenAi))
             Else
                 onlinePlayers.Add(New ConnectedPlayer(receivedPlayerInfoMessage.NameOfPlayer, _senderAndReceiver, receivedPlayerInfoMessage.BuyIn, Nothing))
@@ -260,7 +267,8 @@ Partial Friend Class FormJoinGame
     Private Sub myConnectBackGroundWorker_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles _connectBackGroundWorker.RunWorkerCompleted
         If e.Error IsNot Nothing Then
             AddToLog(e.Error.Message)
-            System.Threading.Thread.Sleep(1500)
+            SetVisibleDisconnect(False)
+            ActivateConnectButton()
             Exit Sub
         ElseIf e.Cancelled Then
             SetVisibleDisconnect(False)
@@ -290,7 +298,7 @@ Partial Friend Class FormJoinGame
 
     Private Sub TxtPort_TextChanged(sender As Object, e As EventArgs) Handles TxtPort.TextChanged
         Dim portNumber As Integer
-        If Integer.TryParse(TxtPort.Text.Trim, portNumber) AndAlso (portNumber > 0 And portNumber < 65535) Then
+        If Integer.TryParse(TxtPort.Text.Trim, portNumber) AndAlso (portNumber > 0 And portNumber <= 65535) Then
             TxtPort.ForeColor = Color.Black
             MyErrorProviderJoin.SetError(TxtPort, String.Empty)
             _syntaxPortOk = True
@@ -386,9 +394,11 @@ Partial Friend Class FormJoinGame
                 _aiOk = False
                 Exit Sub
             End If
+            Dim previousAppdomain = _chosenAppdomain
             _chosenAppdomain = AiManager.CreateSandboxDomain("Sandbox Domain", Application.StartupPath, aiStartPath)
             Dim tempAi As Object = _chosenAppdomain.CreateInstanceAndUnwrap(chosenAi.AssemblyName, chosenAi.TypeName)
             _chosenAi = DirectCast(tempAi, Ai)
+            If previousAppdomain IsNot Nothing Then AppDomain.Unload(previousAppdomain)
             _chosenAi.FileLocation = chosenAi.FileLocation
             _chosenAi.IndexInList = chosenAi.FoundIndex
             _aiOk = True
