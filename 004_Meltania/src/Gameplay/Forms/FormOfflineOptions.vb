@@ -307,6 +307,12 @@ Friend Class FormOfflineOptions
         RadTop.Checked = False
         RadAlwaysDeal.Checked = False
 
+        ' From here on the working arrays are the ones returned by inFormOptionsData. Edits go
+        ' into them and are passed back in SetCurrentUsersChoiceInDataClass.
+        _tempPocketsCheat = inFormOptionsData.GetPocketsCheat
+        _tempTopBottomPer = inFormOptionsData.GetTopBottomPercentage
+        _tempAlwaysPocketsChosen = inFormOptionsData.GetAlwaysPocketsChosen
+
         ' This needs a selection in CmbPlayersHoles. When called from Shown the selection is seat
         ' 0, so the controls show seat 0.
         Select Case inFormOptionsData.GetPocketsCheat(
@@ -322,12 +328,6 @@ Friend Class FormOfflineOptions
             Case Else
                 Throw New InternalErrorException(Sprache.strIntWrongCheatHoles)
         End Select
-
-        ' From here on the working arrays are the ones returned by inFormOptionsData. Edits go
-        ' into them and are passed back in SetCurrentUsersChoiceInDataClass.
-        _tempPocketsCheat = inFormOptionsData.GetPocketsCheat
-        _tempTopBottomPer = inFormOptionsData.GetTopBottomPercentage
-        _tempAlwaysPocketsChosen = inFormOptionsData.GetAlwaysPocketsChosen
 
         ' NumericUpDown throws if the saved value lies outside its Minimum and Maximum.
         NumTop.Value = inFormOptionsData.GetTopBottomPercentage()(CmbPlayersHoles.SelectedIndex, 0)
