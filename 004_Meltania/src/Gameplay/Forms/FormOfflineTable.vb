@@ -272,7 +272,7 @@ Friend NotInheritable Class FormOfflineTable
 		MyBase.Activateall(sender, e)
 	End Sub
 
-	Private Sub lblOpponents_Stack_MouseHover(ByVal sender As Object, ByVal e As EventArgs) Handles LblOpp0Stack.MouseHover, LblOpp1Stack.MouseHover, LblOpp2Stack.MouseHover, LblOpp3Stack.MouseHover, LblOpp7Stack.MouseHover, LblOpp8Stack.MouseHover, LblOpp9Stack.MouseHover
+	Private Sub lblOpponents_Stack_MouseHover(ByVal sender As Object, ByVal e As EventArgs) Handles LblOpp0Stack.MouseHover, LblOpp1Stack.MouseHover, LblOpp2Stack.MouseHover, LblOpp3Stack.MouseHover, LblOpp4Stack.MouseHover, LblOpp5Stack.MouseHover, LblOpp6Stack.MouseHover, LblOpp7Stack.MouseHover, LblOpp8Stack.MouseHover, LblOpp9Stack.MouseHover
 		ShowStackChangeToolTip(DirectCast(sender, Label))
 	End Sub
 	''' <summary>
@@ -357,6 +357,7 @@ Friend NotInheritable Class FormOfflineTable
 		' These items are built in code, not in the designer resources, so the CultureManager
 		' cannot reach them. Their texts are set again by hand here.
 		_activatePlayersToolStripmenuItem.Text = My.Resources.Sprache.menuactPlayers
+		_aiToolStripmenuItem.Text = My.Resources.Sprache.strAI
 		_tableToolStripMenuItem.Text = My.Resources.Sprache.menuTable
 		ChangeCulture()
 	End Sub
