@@ -137,6 +137,7 @@ Namespace Gameplay.Forms
                 Try
                     fs = File.Open(openFileDialog1.FileName, FileMode.Open)
                     Dim bf As New BinaryFormatter()
+                    bf.Binder = New OptionsDataBinder()
                     loadedOptionsData = DirectCast(bf.Deserialize(fs), OptionsData)
                     fs.Close()
 
@@ -272,6 +273,26 @@ Namespace Gameplay.Forms
                 _savedData.MessageBoxDetail = value
             End Set
         End Property
+
+        ''' <summary>
+        ''' resolves only types defined in the application's own option assemblies, and the card
+        ''' pictures that every saved Card holds
+        ''' </summary>
+        Private NotInheritable Class OptionsDataBinder
+            Inherits System.Runtime.Serialization.SerializationBinder
+
+            Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+                If typeName = GetType(Bitmap).FullName Then Return GetType(Bitmap)
+                Dim requestedName As String = New System.Reflection.AssemblyName(assemblyName).Name
+                For Each allowed As System.Reflection.Assembly In New System.Reflection.Assembly() {GetType(OptionsData).Assembly, GetType(MessageFrequency).Assembly}
+                    If String.Equals(allowed.GetName().Name, requestedName, StringComparison.OrdinalIgnoreCase) Then
+                        Dim found As Type = allowed.GetType(typeName, False)
+                        If found IsNot Nothing Then Return found
+                    End If
+                Next
+                Throw New System.Runtime.Serialization.SerializationException(typeName)
+            End Function
+        End Class
     End Class
 
 End Namespace
