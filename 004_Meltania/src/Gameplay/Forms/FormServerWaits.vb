@@ -331,6 +331,14 @@ Partial Friend Class FormServerWaits
             End If
             ' Closing the listening socket through CloseServSocket ends the pending accept this
             ' way. Not calling ExitCallAccept here stops the chain of BeginAccept calls.
+            Try
+                ' Lets DoWork return. If the semaphore was already released, the exception is
+                ' swallowed.
+                _waitHandle.Release()
+            Catch ex3 As Exception When TypeOf ex3 Is SemaphoreFullException OrElse TypeOf ex3 Is IO.IOException OrElse _
+                TypeOf ex3 Is UnauthorizedAccessException
+
+            End Try
             Exit Sub
         End Try
 
@@ -501,6 +509,9 @@ Partial Friend Class FormServerWaits
         ' one only while players are still missing, which together with the backlog of 1 keeps
         ' joining serial.
         If Not _connectedPlayers.AllPlayersHereAlready() Then
+            If inClientToClose IsNot Nothing Then
+                inClientToClose.ShutMeDown(ShutDownReason.ManualStopException)
+            End If
             'to listen for more clients: 
             Try
                 inServer.BeginAccept(AddressOf CallAccept, inServer)
