@@ -35,9 +35,11 @@ Friend Class FormShowLog
     End Sub
 
     Private Sub btnClipboard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClipboard.Click
-        ' Clipboard.SetText throws on an empty log, after the clipboard was already cleared.
+        ' Clipboard.SetText throws on an empty log, so an empty log only clears the clipboard.
         Clipboard.Clear()
-        Clipboard.SetText(LogWindow.Text)
+        If Not String.IsNullOrEmpty(LogWindow.Text) Then
+            Clipboard.SetText(LogWindow.Text)
+        End If
     End Sub
 
 
