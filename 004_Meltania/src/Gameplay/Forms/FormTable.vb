@@ -671,7 +671,7 @@ Partial Class FormTable
         ' dasselbe gilt für alle Elemente die Während eines hands inaktiviert werden
         For i As Integer = 0 To 9
             ' Runs for all ten seats, matching the bounds of the per-seat arrays.
-            Activateall(Me, New PlayerBooleanEventArgs(i, False))
+            Activateall(Me, New PlayerBooleanEventArgs(i, True))
         Next
 
         ' Die Unsichtbarkeit des Start-Buttons wird jetzt zurückgenommen
@@ -1730,6 +1730,14 @@ Partial Class FormTable
 
         ' Löschen der Items der Kontextmenühauptklasse (potsizekontextmenu strip), sodass
         ' neue Items eingefügt werden können. Falls deie Sub erneut durchlaufen wird
+        For lOld As Integer = _potSizeKontextMenuStrip.Items.Count - 1 To 0 Step -1
+            Dim lOldItem As ToolStripItem = _potSizeKontextMenuStrip.Items(lOld)
+            Dim lOldMenuItem As ToolStripMenuItem = TryCast(lOldItem, ToolStripMenuItem)
+            If lOldMenuItem IsNot Nothing AndAlso lOldMenuItem.HasDropDownItems Then
+                lOldMenuItem.DropDown.Dispose()
+            End If
+            lOldItem.Dispose()
+        Next
         _potSizeKontextMenuStrip.Items.Clear()
 
 
