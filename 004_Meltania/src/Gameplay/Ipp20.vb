@@ -105,7 +105,7 @@ Friend Class Ipp20
 
     Private Function MakeHandshakeIppString(ByVal inInfo As String) As String Implements IPokerProtocol.MakeHandshakeIppString
         ' Here come all constants together. As the whole makestring-part is attended to here, all correct strings are centralized here.
-        Return "IPP" & Version & " " & inInfo
+        Return "IPP " & Version & " " & inInfo
     End Function
 
     Private Function MakeHandshakeWelcomeString(ByVal inHandshakeBuyIn As HandshakeBuyInMessage) As String Implements IPokerProtocol.MakeHandshakeWelcomeString
@@ -325,6 +325,9 @@ Friend Class Ipp20
                     Return New PreparedMessage(splitted)
                 End If
             Case "FROM"
+                If splitted.Length < 3 Then
+                    Return New PreparedMessage(New InvalidMessage(MakeStringFromSplitted(splitted)))
+                End If
 
                 Select Case splitted(2)
                         ' FROM NAME CHAT message, has to be covered as fundamental.
