@@ -116,8 +116,12 @@ Friend MustInherit Class ClientHeroTablePlayer
             Next
         Next
         If messageAmountCheck <> inRealBusted.Count Then Throw New Exceptions.ClientOutOfSynchException(String.Format(CultureInfo.InvariantCulture, My.Resources.Sprache.errMesWrongBusted, "BUSTED"))
-        ' This OK is not wrapped, so a SendFailedException here reaches the caller as is.
-        MyClientTableLogic.SenderAndReceiver.SendOkMessage()
+        ' This OK is wrapped, so a SendFailedException here reaches the caller as ClientOutOfSynchException.
+        Try
+            MyClientTableLogic.SenderAndReceiver.SendOkMessage()
+        Catch ex As Exceptions.SendFailedException
+            Throw New Exceptions.ClientOutOfSynchException(ex.Message, ex)
+        End Try
     End Sub
 
     ''' <summary>
