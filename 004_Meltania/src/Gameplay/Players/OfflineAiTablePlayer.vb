@@ -22,6 +22,7 @@ Namespace Gameplay.Players
 
         Private _usedKi As Ai
         Private _calculationManager As Evaluator.CalculationManager
+        Private _calculationErrorMessage As String
 
         Friend Sub New(ByVal inName As String, ByVal inStack As Integer, ByVal inSeatNumber As Integer, _
                        ByVal inTable As TableLogic, ByVal inUsedKi As Ai)
@@ -103,7 +104,8 @@ Namespace Gameplay.Players
         ''' Raised on the calculation's callback, not on the thread waiting in DoMyTurn.
         ''' </summary>
         Friend Sub CalculationError(ByVal inErrorMessage As String) Implements Evaluator.ICalculation.CalculationError
-            Throw New InternalErrorException(inErrorMessage)
+            _calculationErrorMessage = inErrorMessage
+            DoDecisionReady(New DecisionFold(Nothing, Me))
         End Sub
 
         Friend Sub UpdateProgressBar() Implements Evaluator.ICalculation.UpdateProgressBar
@@ -125,9 +127,14 @@ Namespace Gameplay.Players
             lBackGroundWorker.WorkerReportsProgress = False
             lBackGroundWorker.WorkerSupportsCancellation = True
             AddHandler lBackGroundWorker.DoWork, AddressOf Me.BackgroundWorkerDoWork
+            _calculationErrorMessage = Nothing
             lBackGroundWorker.RunWorkerAsync()
 
             WaitLastDecisionReadySynch()
+
+            If _calculationErrorMessage IsNot Nothing Then
+                Throw New InternalErrorException(_calculationErrorMessage)
+            End If
 
             If TableLogic.WantsToQuitTable Then
                 LastDecision = New DecisionFold(Nothing, Me)
