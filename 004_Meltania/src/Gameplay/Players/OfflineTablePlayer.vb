@@ -120,7 +120,10 @@ Namespace Gameplay.Players
                     'if 0 stack activate by stackform
                     If Stack <> 0 Then ActivatedManually()
                 Case PlayerActivationMode.DeactivateMe
-                    If Stack <> 0 Then DeactivatedManually()
+                    If Stack <> 0 Then
+                        TableLogic.CurrentHandState.AddToNumberOfPlayers(-1)
+                        DeactivatedManually()
+                    End If
             End Select
         End Sub
 
