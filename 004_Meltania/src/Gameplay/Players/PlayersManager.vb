@@ -272,7 +272,7 @@ Public MustInherit Class PlayersManager
 
         For Each t_p As TablePlayer In _players
             If Not inCurrentHandState.GetCurrentPlayer.Equals(t_p) AndAlso
-               Not (t_p.GetStateOfPlayer = StateOfPlayer.InTheGame Or t_p.GetStateOfPlayer = StateOfPlayer.Allin) Then
+               (t_p.GetStateOfPlayer = StateOfPlayer.InTheGame Or t_p.GetStateOfPlayer = StateOfPlayer.Allin) Then
                 Dim t_LastMove As MoveFromPlayer = t_p.LastMove
                 If t_LastMove IsNot Nothing AndAlso
                    (t_LastMove.DoneInHandNr = inCurrentHandState.GetHandNumber And
@@ -282,7 +282,8 @@ Public MustInherit Class PlayersManager
                     'called the LAST RAISE
                     If (Not t_LastMove.WasRaisedBefore) And
                        (inCurrentHandState.GetHandStage = StageOfHand.Preflop) Then
-                        Throw New InternalErrorException(My.Resources.Sprache.errIntNoRaiser)
+                        ' An all-in call made before any raise called no raise.
+                        If t_p.GetStateOfPlayer <> StateOfPlayer.Allin Then Throw New InternalErrorException(My.Resources.Sprache.errIntNoRaiser)
                     Else
                         t_ReturnValue += 1
                     End If
