@@ -35,7 +35,7 @@ Namespace Gameplay.Players
         ''' spread-thread it has started.
         ''' </summary>
         ''' <remarks></remarks>
-        Private ReadOnly _spreadSemaphore As New Semaphore(0, 9)
+        Private ReadOnly _spreadSemaphore As New Semaphore(0, 10)
 
         ''' <summary>
         ''' After spreading the list below holds the receives, to whom the message wasn's delivered 
@@ -142,9 +142,11 @@ Namespace Gameplay.Players
                 SpreadInfo.SpreadMe()
             Catch ex As Exception When (TypeOf ex Is SendFailedException OrElse TypeOf ex Is NoAnswerException _
                 OrElse TypeOf ex Is InvalidRemoteAnswerException OrElse TypeOf ex Is ReceiveFailedException)
-                ' Only these four failure types are turned into a result. On success e.Result
-                ' stays Nothing, and the completion handler reads that as delivered. Any other
-                ' exception reaches the handler as e.Error instead.
+                ' Failures are turned into a result. On success e.Result stays Nothing, and the
+                ' completion handler reads that as delivered. A manual stop reaches the handler
+                ' as e.Error instead.
+                e.Result = SpreadInfo
+            Catch ex As Exception When Not TypeOf ex Is ManualStopListeningException
                 e.Result = SpreadInfo
             End Try
         End Sub
