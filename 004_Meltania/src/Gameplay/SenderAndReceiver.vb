@@ -288,7 +288,9 @@ Friend NotInheritable Class SenderAndReceiver : Implements IDisposable
         _regularMessagesArrivedSemaphore.WaitOne()
 
         ' Remove the timer.
-        _timeToAnswerRegular.Enabled = False
+        SyncLock _regularMessagesLock
+            _timeToAnswerRegular.Enabled = False
+        End SyncLock
         ' The wait above has no limit of its own. It ends when a network message, the timeout's
         ' "noanswer", a ShutMeDown sentinel or a FakeCheckFold decision is queued. The timeout is
         ' 4 seconds plus the TimeForAnswer value taken as whole seconds.
@@ -376,6 +378,10 @@ Friend NotInheritable Class SenderAndReceiver : Implements IDisposable
                 e.Cancel = True
                 Return
             End Try
+            ' A zero-byte read means the peer closed the connection.
+            If chunkOfBytes = 0 Then
+                Throw New SocketException(CInt(SocketError.ConnectionReset))
+            End If
             ' Repeats until at least the three header bytes are buffered.
             _receiveBufferOffset += chunkOfBytes
         Loop While _receiveBufferOffset < 3     ' Is there a minimum length?
@@ -511,7 +517,12 @@ Friend NotInheritable Class SenderAndReceiver : Implements IDisposable
                         Continue For
                     End If
                     ' Send an OK message right now.
-                    SendMessage(prepared.IntermediateRequestMessage.GetAckOkString)
+                    Try
+                        SendMessage(prepared.IntermediateRequestMessage.GetAckOkString)
+                    Catch ex As SendFailedException
+                        ShutMeDown(ShutDownReason.ReceiveFailedException)
+                        Return
+                    End Try
                     Continue For
                 End If
 
@@ -592,7 +603,7 @@ Friend NotInheritable Class SenderAndReceiver : Implements IDisposable
                 _timeToAnswerIntermediate.Enabled = False
                 ' The timer reached zero: The timeout has been triggered.
                 ' So go on with an IntermediateNoAnswerGiven object.
-                AddIntermediateAnswerToListSynch(New IntermediateNoAnswerGiven())
+                _intermediateAnswers.Add(New IntermediateNoAnswerGiven())
                 ' Unlocking is done in the ConsumeWAA method.
 
                 ' But now the "problem" arises that we need to release the semaphore here as if it were in
@@ -1184,6 +1195,15 @@ Friend NotInheritable Class SenderAndReceiver : Implements IDisposable
         If Not _alreadyDisposed Then
             If disposing Then
                 ' Managed resources only.
+                If _socket IsNot Nothing Then
+                    _socket.Close()
+                End If
+                If _timeToAnswerRegular IsNot Nothing Then
+                    _timeToAnswerRegular.Dispose()
+                End If
+                If _timeToAnswerIntermediate IsNot Nothing Then
+                    _timeToAnswerIntermediate.Dispose()
+                End If
                 If _asynchReceiver IsNot Nothing Then
                     _asynchReceiver.Dispose()
                 End If
