@@ -43,7 +43,7 @@ Friend Class StackPictureBox
 
         ' Splits the stack into chips greedily, largest first. For example, 1,550 gives one 1k,
         ' one 500 and one 50, three chips in all.
-        Do
+        Do While inStack <> 0
             If inStack >= Chips(q) Then
                 PassendeChips(q) += 1
                 ZahlOderBuntstein += 1
@@ -294,21 +294,27 @@ Friend Class StackPictureBox
                 _countFild = True
                 iChipReihe -= 1
             End If
-        Loop Until _isFilled
+        Loop Until _isFilled OrElse StackHoehe = 0
+
+        MyGraphics.Dispose()
+        SchriftArtFett.Dispose()
+        SchriftArt.Dispose()
+        SchriftArtKlein.Dispose()
 
         ' The image must be set on the UI thread. BeginInvoke posts the update there and returns
         ' without waiting.
         If InvokeRequired() Then
             BeginInvoke(New SetImageAndUpdateDelegate(AddressOf SetImageAndUpdate), MyBitmap)
         Else
-            Image = MyBitmap
-            Update()
+            SetImageAndUpdate(MyBitmap)
         End If
     End Sub
 
     Private Delegate Sub SetImageAndUpdateDelegate(inBitmap As Bitmap)
     Private Sub SetImageAndUpdate(inBitmap As Bitmap)
+        Dim altesBild As System.Drawing.Image = Image
         Image = inBitmap
+        If altesBild IsNot Nothing Then altesBild.Dispose()
         Update()
     End Sub
 
@@ -334,7 +340,9 @@ Friend Class StackPictureBox
     Private Sub ReinitMyStackPicture()
         Dim bmBitmap As New Bitmap(Width, Height)
         bmBitmap.MakeTransparent()
+        Dim altesBild As System.Drawing.Image = Image
         Image = bmBitmap
+        If altesBild IsNot Nothing Then altesBild.Dispose()
     End Sub
 
     ''' <summary>
