@@ -159,11 +159,13 @@ Module GraphicsModul 'needed to achieve a grayscale-version of every card
             gr.DrawLine(Pens.Black, i, 0, 261, 379 - i)
             gr.DrawLine(Pens.Black, 261 - i, 0, 3, 376 - i)
         Next i
+        gr.Dispose()
         Select Case InGrayScaleIt
             Case False
                 pct.Image = bmpscratch
             Case True
                 pct.Image = ConvertToGrayscale(bmpscratch)
+                bmpscratch.Dispose()
         End Select
     End Sub
 
@@ -193,6 +195,8 @@ Module GraphicsModul 'needed to achieve a grayscale-version of every card
 
         ' A top of 163 puts the text near the vertical middle of the 379-pixel card.
         gr.DrawString(strAlreadyInUse, drawFont, Brushes.Red, LeftMargin, 163)
+        drawFont.Dispose()
+        gr.Dispose()
         pct.Image = bmpcard
         ' Repaints the box at once instead of waiting for the message loop.
         pct.Update()
@@ -211,6 +215,7 @@ Module GraphicsModul 'needed to achieve a grayscale-version of every card
         ia.SetColorMatrix(cm)
         g.DrawImage(source, New Rectangle(0, 0, 261, 379), 0, 0, 261, 379, GraphicsUnit.Pixel, ia)
         g.Dispose()
+        ia.Dispose()
         Return bm
     End Function
 End Module
