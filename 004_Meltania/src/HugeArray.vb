@@ -159,8 +159,8 @@ Public Class HugeArray
 
         Try
 
-            Dim fs As New IO.FileStream(DirPlusBackSlash + "HandRanks.dat", IO.FileMode.CreateNew)
-            Dim out As New System.IO.BinaryWriter(fs)
+            Using fs As New IO.FileStream(DirPlusBackSlash + "HandRanks.dat", IO.FileMode.CreateNew)
+            Using out As New System.IO.BinaryWriter(fs)
 
             For ind = 0 To 32487833
 
@@ -185,6 +185,8 @@ Public Class HugeArray
             out.Close()
 
             fs.Close()
+            End Using
+            End Using
 
         Catch ex As Exception
 
@@ -283,6 +285,7 @@ Public Class HugeArray
         Catch ex As System.IO.EndOfStreamException
 
             ShowMsgBox(ex.Message, False)
+            Return False
 
         Finally
             ' Finally also runs on the cancel Return, so the file is closed on every path past the
