@@ -201,12 +201,14 @@ Partial Public Class frmEvaluator
 
     ''' <summary>
     ''' Simulation takes its run length from txtIterations instead of counting boards.
-    ''' Convert.ToUInt64 throws on empty, non-numeric or negative text; txtIterations_TextChanged
+    ''' Empty, non-numeric, negative or zero text starts no run; txtIterations_TextChanged
     ''' keeps btnSimulation disabled for such text.
     ''' </summary>
     Private Sub StartSimulation()
 
-        NeededPerms = Convert.ToUInt64(Trim(txtIterations.Text))
+        Dim Iterations As ULong
+        If Not UInt64.TryParse(Trim(txtIterations.Text), Iterations) OrElse Iterations = 0 Then Exit Sub
+        NeededPerms = Iterations
 
         Call ResetResultLabels()
         Me.Update()
