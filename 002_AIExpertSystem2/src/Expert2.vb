@@ -3700,7 +3700,7 @@ Public Class Expert2
                     Case KickerSituation.LowTripps, KickerSituation.HighPair
                         Select Case CurrentHandState.GetNumberOfPlayers
                             ' With two or three players, a raise needs NrHighestKicker at or
-                            ' below NrPlayersToComeEnum.One. Four to nine players only check,
+                            ' below NrPlayersToComeEnum.One. Four to ten players only check,
                             ' and any other count throws.
                             Case NrPlayersEnum.Two, NrPlayersEnum.Three
                                 If myFirstPair.NrHighestKicker <= NrPlayersToComeEnum.One Then
@@ -3708,7 +3708,7 @@ Public Class Expert2
                                 Else
                                     Return CheckOrCall()
                                 End If
-                            Case NrPlayersEnum.Four, NrPlayersEnum.Five, NrPlayersEnum.Six, NrPlayersEnum.Seven, NrPlayersEnum.Eight, NrPlayersEnum.Nine
+                            Case NrPlayersEnum.Four, NrPlayersEnum.Five, NrPlayersEnum.Six, NrPlayersEnum.Seven, NrPlayersEnum.Eight, NrPlayersEnum.Nine, NrPlayersEnum.Ten
                                 Return CheckOrCall()
                             Case Else
                                 Throw New Exception(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType.Name & " opps" & CurrentHandState.GetNumberOfPlayers.ToString)
@@ -3728,7 +3728,7 @@ Public Class Expert2
                                 Else
                                     Return CheckOrCall()
                                 End If
-                            Case NrPlayersEnum.Three, NrPlayersEnum.Four, NrPlayersEnum.Five, NrPlayersEnum.Six, NrPlayersEnum.Seven, NrPlayersEnum.Eight, NrPlayersEnum.Nine
+                            Case NrPlayersEnum.Three, NrPlayersEnum.Four, NrPlayersEnum.Five, NrPlayersEnum.Six, NrPlayersEnum.Seven, NrPlayersEnum.Eight, NrPlayersEnum.Nine, NrPlayersEnum.Ten
                                 Return CheckOrCall()
                             Case Else
                                 Throw New Exception(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType.Name & " opps" & CurrentHandState.GetNumberOfPlayers.ToString)
