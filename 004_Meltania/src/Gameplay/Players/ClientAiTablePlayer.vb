@@ -23,6 +23,7 @@ Namespace Gameplay.Players
         Private _usedKi As Ai
 
         Private _calculationManager As CalculationManager
+        Private _calculationErrorMessage As String
 
 #Region "ConstrAndDestr"
 
@@ -115,7 +116,8 @@ Namespace Gameplay.Players
         End Sub
 
         Friend Sub CalculationError(ByVal inErrorMessage As String) Implements ICalculation.CalculationError
-            Throw New InternalErrorException(inErrorMessage)
+            _calculationErrorMessage = inErrorMessage
+            DoDecisionReady(New DecisionFold(Nothing, Me))
         End Sub
 
         Friend Sub UpdateProgressBar() Implements ICalculation.UpdateProgressBar
@@ -140,9 +142,14 @@ Namespace Gameplay.Players
 
             Dim myBackground As New System.ComponentModel.BackgroundWorker With {.WorkerReportsProgress = False, .WorkerSupportsCancellation = True}
             AddHandler myBackground.DoWork, AddressOf BackgroundWorkerDoWork
+            _calculationErrorMessage = Nothing
             myBackground.RunWorkerAsync()
 
             WaitLastDecisionReadySynch()
+
+            If _calculationErrorMessage IsNot Nothing Then
+                Throw New InternalErrorException(_calculationErrorMessage)
+            End If
 
             If TableLogic.WantsToQuitTable Then
                 LastDecision = New DecisionFold(Nothing, Me)
