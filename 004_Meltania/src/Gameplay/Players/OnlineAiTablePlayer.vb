@@ -13,6 +13,7 @@ Friend Class OnlineAiTablePlayer
     ''' </summary>
     Private _usedKi As Ais.Ai
     Private _calculationManager As Evaluator.CalculationManager
+    Private _calculationErrorMessage As String
 
     ''' <summary>
     ''' Resetes the player (to play another round)
@@ -145,8 +146,9 @@ Friend Class OnlineAiTablePlayer
     ''' </summary>
     ''' <param name="inErrorMessage">Message of the error</param>
     Friend Sub CalculationError(ByVal inErrorMessage As String) Implements Evaluator.ICalculation.CalculationError
-        ' Calculation errors are raised as an internal error on the thread that reports them.
-        Throw New Exceptions.InternalErrorException(inErrorMessage)
+        ' Calculation errors are raised as an internal error on the thread waiting in DoMyTurn.
+        _calculationErrorMessage = inErrorMessage
+        DoDecisionReady(New Decisions.DecisionFold(Nothing, Me))
     End Sub
 
     ''' <summary>
@@ -174,10 +176,15 @@ Friend Class OnlineAiTablePlayer
         AddHandler backGroundWorker.DoWork, AddressOf BackgroundWorkerDoWork 'Tell the thread what to do
         ' The calculation runs off this thread. DoMyTurn blocks until CalculationCompleted passes
         ' the AI's decision to DoDecisionReady.
+        _calculationErrorMessage = Nothing
         backGroundWorker.RunWorkerAsync() 'Start thread
 
         'Wait synchron until a decision is ready
         WaitLastDecisionReadySynch()
+
+        If _calculationErrorMessage IsNot Nothing Then
+            Throw New Exceptions.InternalErrorException(_calculationErrorMessage)
+        End If
 
         'If the user wants to leave, fold for this player
         If TableLogic.WantsToQuitTable = True Then
