@@ -40,7 +40,9 @@ Friend Class FormDebugWindow
     Private Sub btnClipboard_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnClipboard.Click
         Clipboard.Clear()
 
-        Clipboard.SetText(TxtDebug.Text)
+        If Not String.IsNullOrEmpty(TxtDebug.Text) Then
+            Clipboard.SetText(TxtDebug.Text)
+        End If
     End Sub
 
     Private Sub CloseMe() Implements IFormDebugWindow.CloseMe
