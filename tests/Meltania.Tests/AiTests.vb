@@ -161,6 +161,41 @@ Public Class AiTests
     End Sub
 
     <Fact>
+    Public Sub ExpertThreeGoesOnWithAnOverpairOnTheTurnOfAFullTable()
+        Dim expertThree As Ai = New AiManager().AIs.First(Function(a) a.Name = "AiExpertThree")
+        Using welcome As New FormWelcome, table As New OfflineTableLogic(10, 20, 1000, "Hero", New GameType(CashOrTounrey.Cashgame, Nothing, Nothing, Nothing, Nothing, 0, 0, NetworkType.Offline, False), expertThree)
+            For Each seat As TablePlayer In table.TablePlayersManager.Players
+                If seat.SeatNumber > 0 Then DirectCast(seat, OfflineAiTablePlayer).UsedKi = table.AiManager.GetAiFromFileName(expertThree.FileLocation)
+            Next
+            RunTableStep(table, "InitGame")
+            RunTableStep(table, "StartTheNextStage")
+            ' All ten check or call to the turn, which then shows 2C 7D 9S JH.
+            For Each stage As StageOfHand In {StageOfHand.Preflop, StageOfHand.Flop}
+                Dim nextPlayer As TablePlayer = table.CurrentHandState.GetCurrentPlayer
+                Do
+                    nextPlayer.DoDecisionReady(If(nextPlayer.GetOwesPotts = 0, DirectCast(New DecisionCheck(Nothing, nextPlayer), Decision), New DecisionCall(Nothing, nextPlayer)))
+                    nextPlayer = nextPlayer.DoTheDecision
+                Loop While nextPlayer IsNot Nothing
+                RunTableStep(table, "EndStage")
+                RunTableStep(table, "StartTheNextStage")
+            Next
+            Assert.Equal(10, table.CurrentHandState.GetNumberOfPlayers)
+            Dim board As String() = "2C 7D 9S JH".Split(" "c)
+            For i As Integer = 0 To 3
+                table.CurrentHandState.TableBridge.SetBridgeCard(i, Card.GetCardNrByName(board(i)))
+            Next
+            ' A pair of aces checks when nothing is owed, and calls a bet.
+            Dim first As OfflineAiTablePlayer = DirectCast(table.CurrentHandState.GetCurrentPlayer, OfflineAiTablePlayer)
+            first.SetPockets({Card.GetCardNrByName("AH"), Card.GetCardNrByName("AD")})
+            Assert.IsType(Of DecisionCheck)(first.UsedKi.MakeDecision({50, 5, 45}, first.CalcMyHandValue))
+            first.DoDecisionReady(New DecisionRaise(Nothing, first, 40))
+            Dim second As OfflineAiTablePlayer = DirectCast(first.DoTheDecision, OfflineAiTablePlayer)
+            second.SetPockets({Card.GetCardNrByName("AH"), Card.GetCardNrByName("AD")})
+            Assert.IsType(Of DecisionCall)(second.UsedKi.MakeDecision({50, 5, 45}, second.CalcMyHandValue))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AiSwappedInDuringAHandDecidesFromTheSeatsPockets()
         Using welcome As New FormWelcome, table As New OfflineTableLogic(10, 20, 1000, "Hero", New GameType(CashOrTounrey.Cashgame, Nothing, Nothing, Nothing, Nothing, 0, 0, NetworkType.Offline, False), New AiManager().AIs.First())
             table.DeactivateDoesNotPlayAtBegin(6)

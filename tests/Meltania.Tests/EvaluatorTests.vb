@@ -34,8 +34,8 @@ Public Class EvaluatorTests
     Private ReadOnly _driver As New Windows.Forms.Timer With {.Interval = 50}
 
     Public Sub New()
-        ' Mono puts the application-data folder under XDG_CONFIG_HOME; the calculator copies the
-        ' shipped files from the working directory, the program's folder.
+        ' Mono puts the application-data folder under XDG_CONFIG_HOME; the tests start in the
+        ' program's folder, as the program does.
         Directory.CreateDirectory(_appData)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", _appData)
         Environment.CurrentDirectory = Path.GetDirectoryName(GetType(FormEvaluator).Assembly.Location)
@@ -145,6 +145,16 @@ Public Class EvaluatorTests
             Assert.Null(showdowns.DropDownItems("Test showdown"))
             Assert.Equal(2, showdowns.DropDownItems.Count)
             Assert.DoesNotContain("Test showdown", File.ReadAllText(ShowdownsFile))
+        End Using
+        Assert.Empty(_messages)
+    End Sub
+
+    <Fact>
+    Public Sub CalculatorStartedFromAnotherFolderCopiesTheShippedShowdowns()
+        ' As from a shortcut that starts the program in another folder.
+        Environment.CurrentDirectory = _appData
+        Using evaluator As FormEvaluator = OpenEvaluator()
+            Assert.Equal(2, MenuItem(evaluator, "ShowdownsToolStripMenuItem").DropDownItems.Count)
         End Using
         Assert.Empty(_messages)
     End Sub

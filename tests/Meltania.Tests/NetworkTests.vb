@@ -257,7 +257,14 @@ Public Class NetworkTests
         Assert.True(clientSide.Lines.TryTake(line, 5000))
         Assert.Equal("Host: thanks, you too", line)
 
+        ' An OK that never comes times out, and so does the next: each wait has its own time.
+        Dim timedOut As Exception = Record.Exception(Sub() client.ReceiveChatOkMessage())
+        Assert.NotNull(timedOut)
+        Assert.IsType(timedOut.GetType(), Record.Exception(Sub() client.ReceiveChatOkMessage()))
+
+        ' The client leaves, and the server's next wait ends as a failed receive, not a timeout.
         client.ShutMeDown(ShutDownReason.ManualStopException)
+        Assert.IsType(Of ReceiveFailedException)(Record.Exception(Sub() server.ReceiveAckOkMessage()))
         server.ShutMeDown(ShutDownReason.ManualStopException)
     End Sub
 

@@ -233,6 +233,20 @@ Public Class OfflineGameTests
     End Sub
 
     <Fact>
+    Public Sub BigBlindAddedWithoutAValidFirstSmallBlindAddsHalfOfIt()
+        Using welcome As New FormWelcome, setup As New FormChoosePreSettings
+            setup.Show()
+            Find(Of TabControl)(setup, "TabControlCashOrTourney").SelectedIndex = 1
+            Find(Of RadioButton)(setup, "radManual").Checked = True
+            Find(Of TextBox)(setup, "txtSB").Text = ""
+            Find(Of TextBox)(setup, "txtBB").Text = "20"
+            Find(Of TextBox)(setup, "txtAddBB").Text = "40"
+            Find(Of Button)(setup, "btnAddBB").PerformClick()
+            Assert.EndsWith(ControlChars.Lf & "20", ControlChars.Lf & Find(Of RichTextBox)(setup, "rtxtSmall").Text.TrimEnd())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub HandsArePlayedUntilAShowdownPaysTheBestHand()
         Using welcome As New FormWelcome, setup As New FormChoosePreSettings
             Dim table As FormOfflineTable = StartCashGame(setup, 2)
