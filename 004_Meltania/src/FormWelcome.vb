@@ -138,10 +138,10 @@ Friend Class FormWelcome
         If dlg.ShowMeAsDialog = Windows.Forms.DialogResult.OK Then
             ' The table is built from the dialog's values before DisposeMe, so that the values are
             ' read from a live dialog.
-            Dim nub As New FormClientTable(dlg.ReceivedSb, dlg.ReceivedBb, dlg.GetConnectedPlayers, dlg.TypeOfGame)
+            Dim clientTable As New FormClientTable(dlg.ReceivedSb, dlg.ReceivedBb, dlg.GetConnectedPlayers, dlg.TypeOfGame)
             dlg.DisposeMe()
-            nub.Show()
-            nub.Focus()
+            clientTable.Show()
+            clientTable.Focus()
         Else : dlg.DisposeMe()
         End If
 
@@ -151,22 +151,22 @@ Friend Class FormWelcome
 
         ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here
         ' explicitly.
-        Dim prdnomic As New FormChoosePreSettingsNetwork
-        prdnomic.ShowDialog()
-        prdnomic.Dispose()
+        Dim settingsDialog As New FormChoosePreSettingsNetwork
+        settingsDialog.ShowDialog()
+        settingsDialog.Dispose()
 
     End Sub
 
     Private Shared Sub lblEvaluator_Click(sender As Object, e As EventArgs) Handles LblCalculator.Click
-        Dim nub As New FormEvaluator
-        nub.Show()
+        Dim calculator As New FormEvaluator
+        calculator.Show()
     End Sub
 
     Private Shared Sub LblLocalGame_Click(sender As Object, e As EventArgs) Handles LblLocalGame.Click
 
-        Dim prdnomic As New FormChoosePreSettings
-        prdnomic.ShowDialog()
-        prdnomic.Dispose()
+        Dim settingsDialog As New FormChoosePreSettings
+        settingsDialog.ShowDialog()
+        settingsDialog.Dispose()
 
     End Sub
 

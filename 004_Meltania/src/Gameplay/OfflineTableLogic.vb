@@ -211,15 +211,15 @@ Namespace Gameplay
         ''' <returns> FALSE, if hand ends immediately, TRUE if the hand continues.</returns>
         Protected Overrides Function PreEndHand() As Boolean
 
-            Dim txt2268 As New Common.LanguageStrings(Environment.NewLine, False, True)
+            Dim stageDoneText As New Common.LanguageStrings(Environment.NewLine, False, True)
             Select Case CurrentHandState.GetHandStage
 
                 Case StageOfHand.Preflop
-                    txt2268.AddFormatString("strStageCompleted", True, CurrentHandState.NameOfCurrentStage, Nothing, Nothing)
+                    stageDoneText.AddFormatString("strStageCompleted", True, CurrentHandState.NameOfCurrentStage, Nothing, Nothing)
                 Case Else
-                    txt2268.AddFormatString("strStageAfterCompleted", True, CurrentHandState.NameOfCurrentStage, Nothing, Nothing)
+                    stageDoneText.AddFormatString("strStageAfterCompleted", True, CurrentHandState.NameOfCurrentStage, Nothing, Nothing)
             End Select
-            OnPrintAndAddToLog(Me, New EventArguments.LanguageStringsEventArgs(txt2268))
+            OnPrintAndAddToLog(Me, New EventArguments.LanguageStringsEventArgs(stageDoneText))
 
             Dim txt As Common.LanguageStrings
 

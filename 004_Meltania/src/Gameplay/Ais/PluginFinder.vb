@@ -92,13 +92,13 @@ Public Class PluginFinder
             ' case-insensitive check keeps only names that end exactly in ".dll".
             If (file.Substring(Math.Max(0, file.Length - 4)).Equals(".dll", StringComparison.OrdinalIgnoreCase)) Then
                 Try
-                    Dim assembly__1 As Assembly = Assembly.LoadFrom(file)
-                    For Each t As Type In assembly__1.GetExportedTypes()
+                    Dim pluginAssembly As Assembly = Assembly.LoadFrom(file)
+                    For Each t As Type In pluginAssembly.GetExportedTypes()
                         ' Ai itself is excluded. Every other exported type assignable to Ai
                         ' counts, including further abstract subtypes.
                         If (t IsNot pluginType) And pluginType.IsAssignableFrom(t) Then
                             result.Add( _
-                                New TypeLocator(assembly__1.FullName, t.FullName, file, unique))
+                                New TypeLocator(pluginAssembly.FullName, t.FullName, file, unique))
                             ' The counter runs across all files. The third plugin found anywhere
                             ' in the directory gets FoundIndex 2.
                             unique += 1
@@ -124,11 +124,11 @@ Public Class PluginFinder
 
         If (inPlugin.Substring(Math.Max(0, inPlugin.Length - 4)).Equals(".dll", StringComparison.OrdinalIgnoreCase)) Then
             Try
-                Dim assembly__1 As Assembly = Assembly.LoadFrom(inPlugin)
-                For Each t As Type In assembly__1.GetExportedTypes()
+                Dim pluginAssembly As Assembly = Assembly.LoadFrom(inPlugin)
+                For Each t As Type In pluginAssembly.GetExportedTypes()
                     If (t IsNot pluginType) And pluginType.IsAssignableFrom(t) Then
                         Return New TypeLocator( _
-                            assembly__1.FullName, t.FullName, inPlugin, 0)
+                            pluginAssembly.FullName, t.FullName, inPlugin, 0)
                     End If
                 Next
             Catch ex As Exception

@@ -903,10 +903,10 @@ Partial Class FormTable
         ' TableLayoutPanelPlayerYou at bottom centre. Seat 1 is bottom left, seats 2 and 3 are on
         ' the left from lower to upper, seats 4 to 6 run along the top from left to right, seats 7
         ' and 8 are on the right from upper to lower, and seat 9 is bottom right.
-        For lerhoeheNPanel As Integer = 0 To 9
+        For seat As Integer = 0 To 9
             ' Falls es sich ober im oberen Bereich oder oben rechts oder links befindet,
             ' so soll das Bild als gespiegelt angezeigt werden
-            If lerhoeheNPanel = 2 Or lerhoeheNPanel = 3 Or lerhoeheNPanel = 7 Or lerhoeheNPanel = 8 Then
+            If seat = 2 Or seat = 3 Or seat = 7 Or seat = 8 Then
                 ' Only the side seats, 2 and 3 on the left and 7 and 8 on the right, get the
                 ' mirrored stack picture.
                 lStacklabel = New StackPictureBox(True)
@@ -919,14 +919,14 @@ Partial Class FormTable
             lStacklabel.SizeMode = PictureBoxSizeMode.Zoom
             ' The control name is the resource prefix followed by the seat number in invariant
             ' digits, for example seat 7 gives prefix & "7".
-            lStacklabel.Name = My.Resources.Sprache.pctStackPicture & Convert.ToString(lerhoeheNPanel, CultureInfo.InvariantCulture)
+            lStacklabel.Name = My.Resources.Sprache.pctStackPicture & Convert.ToString(seat, CultureInfo.InvariantCulture)
 
             ' Each stack picture goes into the cell of its side panel that faces the board. Bottom
             ' seats sit in row 1 with their stack picture in row 0, top seats sit in row 0 with it
             ' in row 1, the left seats sit in column 0 with it in column 1, and the right seats
             ' sit in column 1 with it in column 0. Moving a seat panel in the designer requires
             ' moving its stack picture here as well.
-            Select Case lerhoeheNPanel
+            Select Case seat
                 Case 0
                     TableLayoutPanelBottomPlayers.Controls.Add(lStacklabel, 1, 0)
                 Case 1
@@ -949,7 +949,7 @@ Partial Class FormTable
                     TableLayoutPanelBottomPlayers.Controls.Add(lStacklabel, 2, 0)
             End Select
 
-            _stackPictureBoxes(lerhoeheNPanel) = lStacklabel
+            _stackPictureBoxes(seat) = lStacklabel
         Next
 
 
@@ -1118,11 +1118,11 @@ Partial Class FormTable
 
         ' Die CardPictureBoxen werden in das zweidimensionale Array eingefügt, wobei jede
         ' Zeile genau die beiden Karten desselben Spielers enthält
-        For lerhoeheNPanel = 0 To 9
-            ' Die Karten des Spielers werden ausgegeben. caaer = 0 => erste Karte, caaer = 1 => 2. Karte
-            For caaer = 0 To 1
+        For seat = 0 To 9
+            ' Die Karten des Spielers werden ausgegeben. cardIndex = 0 => erste Karte, cardIndex = 1 => 2. Karte
+            For cardIndex = 0 To 1
                 ' Initialisieren des Kartenobjektes
-                _playersCardPictureBoxes(lerhoeheNPanel, caaer) = New CardPictureBox
+                _playersCardPictureBoxes(seat, cardIndex) = New CardPictureBox
             Next
         Next
 
