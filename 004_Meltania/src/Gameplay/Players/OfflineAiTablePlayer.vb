@@ -73,26 +73,26 @@ Namespace Gameplay.Players
         Friend Sub CalculationCompleted() Implements Evaluator.ICalculation.CalculationCompleted
             Dim lFromCalc As ULong(,) = _calculationManager.GetWinTieOverAll
 
-            Dim lTWT(2) As Single
-            Dim lpd As Integer = SeatNumber
+            Dim lWinTieLoss(2) As Single
+            Dim lResultRow As Integer = SeatNumber
 
             ' Converts the seat number to the row in the results by skipping seats up to and
-            ' including this one whose state is -1 or -3. Example: seat 3 with seats 0 and 2 at -1
-            ' reads row 1.
+            ' including this one that are folded or do not play. Example: seat 3 with seats 0 and 2
+            ' folded reads row 1.
             For i As Integer = 0 To SeatNumber
-                Select Case CInt(TableLogic.TablePlayersManager.Players(i).GetStateOfPlayer)
-                    Case -1, -3
-                        lpd -= 1
+                Select Case TableLogic.TablePlayersManager.Players(i).GetStateOfPlayer
+                    Case StateOfPlayer.Folded, StateOfPlayer.Doesntplay
+                        lResultRow -= 1
                 End Select
             Next
 
             ' Counts become percentages of NeededPerms. Example: 250 wins of 1000 perms gives 25,
             ' and the third value is the remainder left after wins and ties.
-            lTWT(0) = CSng(lFromCalc(lpd, 0) / (_calculationManager.NeededPerms / 100))
-            lTWT(1) = CSng(lFromCalc(lpd, 1) / (_calculationManager.NeededPerms / 100))
-            lTWT(2) = 100 - lTWT(0) - lTWT(1)
+            lWinTieLoss(0) = CSng(lFromCalc(lResultRow, 0) / (_calculationManager.NeededPerms / 100))
+            lWinTieLoss(1) = CSng(lFromCalc(lResultRow, 1) / (_calculationManager.NeededPerms / 100))
+            lWinTieLoss(2) = 100 - lWinTieLoss(0) - lWinTieLoss(1)
 
-            DoDecisionReady(_usedKi.MakeDecision(lTWT, CalcMyHandValue))
+            DoDecisionReady(_usedKi.MakeDecision(lWinTieLoss, CalcMyHandValue))
 
         End Sub
 

@@ -106,15 +106,15 @@ Friend Class OnlineAiTablePlayer
         Dim winTieOverAll As ULong(,) = _calculationManager.GetWinTieOverAll
 
         'Calc my (as player) value
-        Dim ringG As Integer = SeatNumber
+        Dim resultRow As Integer = SeatNumber
         Dim i As Integer
-        ' Counts seats 0 through SeatNumber, own seat included, whose state is -1 or -3. Each one
-        ' lowers the row used in winTieOverAll. Example: seat 3 with seat 1 in state -1 gives row
-        ' 2.
+        ' Counts seats 0 through SeatNumber, own seat included, that are folded or do not play.
+        ' Each one lowers the row used in winTieOverAll. Example: seat 3 with seat 1 folded gives
+        ' row 2.
         For i = 0 To SeatNumber
-            Select Case CInt(TableLogic.TablePlayersManager.Players(i).GetStateOfPlayer)
-                Case -1, -3 'Once one player left, ringGrp is one lower
-                    ringG -= 1
+            Select Case TableLogic.TablePlayersManager.Players(i).GetStateOfPlayer
+                Case Enums.StateOfPlayer.Folded, Enums.StateOfPlayer.Doesntplay 'Once one player left, resultRow is one lower
+                    resultRow -= 1
             End Select
         Next
 
@@ -124,8 +124,8 @@ Friend Class OnlineAiTablePlayer
         Dim vTable As Single() = New Single(2) {}
         ' NeededPerms / 100 turns a count into a percentage. Example: 250 wins out of 1000
         ' permutations gives 250 / 10 = 25.
-        vTable(0) = CSng(winTieOverAll(ringG, 0) / (_calculationManager.NeededPerms / 100))
-        vTable(1) = CSng(winTieOverAll(ringG, 1) / (_calculationManager.NeededPerms / 100))
+        vTable(0) = CSng(winTieOverAll(resultRow, 0) / (_calculationManager.NeededPerms / 100))
+        vTable(1) = CSng(winTieOverAll(resultRow, 1) / (_calculationManager.NeededPerms / 100))
         ' Loss is whatever is left, so the three values always add up to 100.
         vTable(2) = 100 - vTable(0) - vTable(1)
 
