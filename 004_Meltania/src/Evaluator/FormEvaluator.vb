@@ -193,7 +193,7 @@ Partial Friend Class FormEvaluator
                 Return
             End If
         End If
-        _calculationManager = New CalculationManager(_nrPlayers, _bridge, _evalPlayers, _cardDeck, False, StandardToolStripMenuItem.Checked, Me, FormWelcome.HugeArray, 4, tempNeededPerms)
+        _calculationManager = New CalculationManager(_nrPlayers, _bridge, _evalPlayers, _cardDeck, False, StandardToolStripMenuItem.Checked, Me, FormWelcome.HugeArray, EvaluatorCalled, tempNeededPerms)
         EnDisableButtons(False)
         LblEnd.Text = Convert.ToString(tempNeededPerms, CultureInfo.InvariantCulture)
         _calculationManager.BeginCalculationForAllThreads()
@@ -217,7 +217,7 @@ Partial Friend Class FormEvaluator
         LblEnd.Visible = True
         EnDisableButtons(False)
         ' The count was parsed at the start of this method.
-        _calculationManager = New CalculationManager(_nrPlayers, _bridge, _evalPlayers, _cardDeck, True, StandardToolStripMenuItem.Checked, Me, FormWelcome.HugeArray, 4, iterations)
+        _calculationManager = New CalculationManager(_nrPlayers, _bridge, _evalPlayers, _cardDeck, True, StandardToolStripMenuItem.Checked, Me, FormWelcome.HugeArray, EvaluatorCalled, iterations)
         _calculationManager.BeginCalculationForAllThreads()
     End Sub
 

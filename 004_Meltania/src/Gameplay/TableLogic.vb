@@ -163,7 +163,7 @@ Namespace Gameplay
 
         Protected Sub StartCalculation()
             ' Caller id 1 makes the completion run AdviseCalcuCompleted.
-            _calculationManager = New CalculationManager(_playersManager.GetPlayersWhoStillCanWin, _currentHandState.TableBridge, _playersManager.Players, _currentHandState.CardDeck, True, Me, Nothing, 1, _currentHandState.GetCurrentPlayer, _formOptions.Speed)
+            _calculationManager = New CalculationManager(_playersManager.GetPlayersWhoStillCanWin, _currentHandState.TableBridge, _playersManager.Players, _currentHandState.CardDeck, True, Me, Nothing, ShowAdviseCalled, _currentHandState.GetCurrentPlayer, _formOptions.Speed)
             _calculationManager.BeginCalculationForAllThreads()
         End Sub
 
@@ -368,7 +368,7 @@ Namespace Gameplay
 
         Protected Sub AnimatedBridgePreEnd()
             ' Caller id 3 makes the completion run AnimatedShowDownHandCompleted.
-            _calculationManager = New CalculationManager(_playersManager.GetPlayersWhoStillCanWin, _currentHandState.TableBridge, _playersManager.Players, _currentHandState.CardDeck, True, Me, Nothing, 3, Nothing, _formOptions.Speed)
+            _calculationManager = New CalculationManager(_playersManager.GetPlayersWhoStillCanWin, _currentHandState.TableBridge, _playersManager.Players, _currentHandState.CardDeck, True, Me, Nothing, AnimatedShowdownCalled, Nothing, _formOptions.Speed)
             _calculationManager.BeginCalculationForAllThreads()
         End Sub
 
@@ -804,13 +804,13 @@ Namespace Gameplay
         End Sub
 
         Private Sub CalculationCompleted() Implements ICalculation.CalculationCompleted
-            ' The ids must match the ones passed to CalculationManager: 1 in StartCalculation
-            ' (advice) and 3 in AnimatedBridgePreEnd (showdown animation). Any other id is an
-            ' internal error.
+            ' The ids must match the ones passed to CalculationManager: ShowAdviseCalled in
+            ' StartCalculation and AnimatedShowdownCalled in AnimatedBridgePreEnd. Any other id is
+            ' an internal error.
             Select Case _calculationManager.WhoCalled
-                Case 1
+                Case ShowAdviseCalled
                     AdviseCalcuCompleted()
-                Case 3
+                Case AnimatedShowdownCalled
                     AnimatedShowDownHandCompleted()
                 Case Else
                     Throw New Exceptions.InternalErrorException(My.Resources.Sprache.errIntInvalidCaller)

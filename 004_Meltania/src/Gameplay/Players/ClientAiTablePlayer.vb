@@ -162,7 +162,7 @@ Namespace Gameplay.Players
             ' The manager is built on the worker thread. _calculationManager may therefore still
             ' be Nothing when CancelAllThreads or HasARunningThread run. This player is passed in
             ' so the calculation reports back through the ICalculation members above.
-            _calculationManager = New CalculationManager(TableLogic.TablePlayersManager.GetPlayersWhoStillCanWin(), TableLogic.CurrentHandState.TableBridge, TableLogic.TablePlayersManager.Players, TableLogic.CurrentHandState.CardDeck, True, Me, Nothing, 2, Me, TableLogic.TableFormOptions.Speed)
+            _calculationManager = New CalculationManager(TableLogic.TablePlayersManager.GetPlayersWhoStillCanWin(), TableLogic.CurrentHandState.TableBridge, TableLogic.TablePlayersManager.Players, TableLogic.CurrentHandState.CardDeck, True, Me, Nothing, MyMoveCalled, Me, TableLogic.TableFormOptions.Speed)
             _calculationManager.BeginCalculationForAllThreads()
         End Sub
 

@@ -150,7 +150,7 @@ Namespace Gameplay.Players
         Private Sub BackgroundWorkerDoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
             ' _calculationManager is assigned on the worker thread, so CancelAllThreads and
             ' HasARunningThread see Nothing until this line has run.
-            _calculationManager = New Evaluator.CalculationManager(TableLogic.TablePlayersManager.GetPlayersWhoStillCanWin, TableLogic.CurrentHandState.TableBridge, TableLogic.TablePlayersManager.Players, TableLogic.CurrentHandState.CardDeck, True, Me, Nothing, 2, Me, TableLogic.TableFormOptions.Speed)
+            _calculationManager = New Evaluator.CalculationManager(TableLogic.TablePlayersManager.GetPlayersWhoStillCanWin, TableLogic.CurrentHandState.TableBridge, TableLogic.TablePlayersManager.Players, TableLogic.CurrentHandState.CardDeck, True, Me, Nothing, MyMoveCalled, Me, TableLogic.TableFormOptions.Speed)
 
             _calculationManager.BeginCalculationForAllThreads()
         End Sub

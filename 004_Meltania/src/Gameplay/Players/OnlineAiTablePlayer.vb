@@ -209,8 +209,8 @@ Friend Class OnlineAiTablePlayer
 
         'Start calculation and ask me (this) for what I should do with it.
         _calculationManager = New Evaluator.CalculationManager(
-        TableLogic.TablePlayersManager.GetPlayersWhoStillCanWin, CType(TableLogic.CurrentHandState.TableBridge, Common.Bridge),
-        TableLogic.TablePlayersManager.Players, TableLogic.CurrentHandState.CardDeck, True, Me, Nothing, 2, Me, TableLogic.TableFormOptions.Speed)
+        TableLogic.TablePlayersManager.GetPlayersWhoStillCanWin, TableLogic.CurrentHandState.TableBridge,
+        TableLogic.TablePlayersManager.Players, TableLogic.CurrentHandState.CardDeck, True, Me, Nothing, Common.MyMoveCalled, Me, TableLogic.TableFormOptions.Speed)
         ' This player is passed as the callback, so the results come back through
         ' CalculationCompleted.
         _calculationManager.BeginCalculationForAllThreads() 'Start calculation
