@@ -301,8 +301,8 @@ Friend Class FormChoosePreSettingsNetwork
         _chosenName = txtYourName.Text.Trim()
         ' Requires 1 to 14 characters after trimming, and 14 is also passed into the error
         ' message.
-        If _chosenName.Length > 14 Or _chosenName.Length < 1 Then
-            MyErrorProvider.SetError(txtYourName, String.Format(CultureInfo.InvariantCulture, strNameOfPlayerError, 14))
+        If _chosenName.Length > Common.MaxNameLength Or _chosenName.Length < 1 Then
+            MyErrorProvider.SetError(txtYourName, String.Format(CultureInfo.InvariantCulture, strNameOfPlayerError, Common.MaxNameLength))
             txtYourName.ForeColor = Color.Red
             _nameOk = False
             ActivateOkButton()

@@ -250,7 +250,7 @@ Friend NotInheritable Class SenderAndReceiver : Implements IDisposable
                                            TypeOf ex Is ArgumentOutOfRangeException
                     sendSuccess = False
                     sendTries += 1
-                    If sendTries = 3 Then
+                    If sendTries = Common.MaxSendTries Then
                         Throw New SendFailedException(Sprache.errSendError + ": " + ex.Message)
                     End If
                 End Try

@@ -67,8 +67,8 @@ Friend Class FormChangeName
     Private Sub TxtChangeName_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TxtChangeName.TextChanged
         ' Checks run in the order length, duplicate, forbidden characters. Only the first failure
         ' is shown.
-        If TxtChangeName.Text.Length > 14 Or TxtChangeName.Text.Length = 0 Then
-            NameErrorProvider.SetError(TxtChangeName, String.Format(CultureInfo.InvariantCulture, My.Resources.Sprache.strNameOfPlayerError, CInt(14)))
+        If TxtChangeName.Text.Length > Common.MaxNameLength Or TxtChangeName.Text.Length = 0 Then
+            NameErrorProvider.SetError(TxtChangeName, String.Format(CultureInfo.InvariantCulture, My.Resources.Sprache.strNameOfPlayerError, Common.MaxNameLength))
             TxtChangeName.ForeColor = Drawing.Color.Red
             BtnOK.Enabled = False
             Return

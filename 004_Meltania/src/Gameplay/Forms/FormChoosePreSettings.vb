@@ -456,11 +456,11 @@ Friend Class FormChoosePreSettings
         ' The length test uses the trimmed text, and the limit of 14 is also passed into the
         ' message. The character test below looks at the untrimmed text, so leading or trailing
         ' spaces are rejected there.
-        If _chosenName.Length > 14 Or _chosenName.Length < 1 Then
+        If _chosenName.Length > MaxNameLength Or _chosenName.Length < 1 Then
 
             MyErrorProvider.SetError(TxtNameOfPlayer,
                                      String.Format(CultureInfo.InvariantCulture,
-                                                   strNameOfPlayerError, 14))
+                                                   strNameOfPlayerError, MaxNameLength))
 
             TxtNameOfPlayer.ForeColor = Color.Red
             _nameOk = False

@@ -314,8 +314,8 @@ Partial Friend Class FormJoinGame
     Private Sub txtNameOfPlayer_TextChanged(sender As Object, e As EventArgs) Handles TxtNameOfPlayer.TextChanged
         _chosenName = TxtNameOfPlayer.Text.Trim
         Dim nameLength As Integer = _chosenName.Length
-        If nameLength > 14 Or nameLength < 1 Then
-            MyErrorProviderJoin.SetError(TxtNameOfPlayer, String.Format(CultureInfo.InvariantCulture, strNameOfPlayerError, 14))
+        If nameLength > MaxNameLength Or nameLength < 1 Then
+            MyErrorProviderJoin.SetError(TxtNameOfPlayer, String.Format(CultureInfo.InvariantCulture, strNameOfPlayerError, MaxNameLength))
             TxtNameOfPlayer.ForeColor = Color.Red
             _syntaxNameOk = False
         Else
