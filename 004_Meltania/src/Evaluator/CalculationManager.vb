@@ -173,7 +173,7 @@ Friend Class CalculationManager
             ' The product is computed as Integer, and at most 255 * 50,000 = 12,750,000, so it
             ' fits. A speed factor of 4 gives 200,000 samples, and this count becomes the divisor
             ' in GetPercentagesArray.
-            _neededPerms = Convert.ToUInt64(50000 * inSpeedfactor, System.Globalization.CultureInfo.InvariantCulture)
+            _neededPerms = Convert.ToUInt64(SpeedConstant * inSpeedfactor, System.Globalization.CultureInfo.InvariantCulture)
 
         Else
             _simulate = False

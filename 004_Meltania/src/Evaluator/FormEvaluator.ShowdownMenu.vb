@@ -25,11 +25,11 @@ Partial Class FormEvaluator
     ''' </summary>
     ''' <returns>Path to user appdir</returns>
     Private Shared Function MakeUserAppDir() As String
-        Dim commonAppPath As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "MeltaNia Poker Suite")
+        Dim commonAppPath As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), AppDataDir)
         If Not Directory.Exists(commonAppPath) Then
             Directory.CreateDirectory(commonAppPath)
         End If
-        Dim appPath As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "MeltaNia Poker Suite")
+        Dim appPath As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), AppDataDir)
         If Not Directory.Exists(appPath) Then
             Directory.CreateDirectory(appPath)
         End If
@@ -67,7 +67,7 @@ Partial Class FormEvaluator
     Private Shared Sub SaveXml(ByVal inDoc As XmlDocument)
         ' This path is built without MakeUserAppDir, so the folder must already exist from an
         ' earlier load.
-        Dim documentPath As String = Path.Combine(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "MeltaNia Poker Suite"), XmlFileName)
+        Dim documentPath As String = Path.Combine(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), AppDataDir), XmlFileName)
         Try
             Using outPutStream As New FileStream(documentPath, FileMode.OpenOrCreate, FileAccess.Write, FileShare.None)
 
@@ -397,7 +397,7 @@ Partial Class FormEvaluator
         Dim neededRounds As BigInteger = CalculationManager.CalculateNeededPerms(_evalPlayers, _bridge, _nrPlayers, _formDeadCards)
         ' Below 15,000,000 permutations every case is enumerated exactly; at or above that, the
         ' result is sampled.
-        If neededRounds < 15000000UL Then
+        If neededRounds < Calculation.SimualteIfHigherThanThis Then
             StartEnumeration(neededRounds)
         Else
             StartSimulation()

@@ -105,7 +105,7 @@ Partial Friend Class FormEvaluator
         Dim tempNeededPerms As BigInteger = CalculationManager.CalculateNeededPerms(_evalPlayers, _bridge, inNumberOfPlayers, Nothing)
         ' Below 15,000,000 combinations every deal is counted; above that, random trials are run
         ' instead.
-        If tempNeededPerms < 15000000UL Then
+        If tempNeededPerms < Calculation.SimualteIfHigherThanThis Then
             StartEnumeration(tempNeededPerms)
         Else
             StartSimulation()

@@ -24,7 +24,7 @@ Friend Class HugeArray
         ' Upper bound 32487833 gives 32487834 entries; the write loop, the read loop and the file
         ' size check use the same count and must change together.
         _hr = New Integer(32487833) {}
-        _pathToHugeFile = Path.Combine(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "MeltaNia Poker Suite"), "HandRanks.dat")
+        _pathToHugeFile = Path.Combine(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), AppDataDir), "HandRanks.dat")
     End Sub
 
 #Region "Creation + Saving"

@@ -94,7 +94,7 @@ Friend Class AiManager
         Dim seed = BitConverter.ToInt32(randomBytes, 0)
         _randomGernerator = New Random(seed)
 
-        _aiPath = Application.StartupPath & "\AIs"
+        _aiPath = Application.StartupPath & Common.AiSubfolder
 
         _ais = New List(Of Ai)
         _domains = New List(Of AppDomain)

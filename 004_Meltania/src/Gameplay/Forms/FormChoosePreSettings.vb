@@ -1506,7 +1506,7 @@ Friend Class FormChoosePreSettings
         Dim dlgChoseAi As New OpenFileDialog
         ' The AI folder under the program folder is both the start folder of the dialog and the
         ' extra path handed to the sandbox domain.
-        Dim startPath As String = Windows.Forms.Application.StartupPath & "\AIs"
+        Dim startPath As String = Windows.Forms.Application.StartupPath & AiSubfolder
 
         With dlgChoseAi
             .Title = strOpenSettings

@@ -383,7 +383,7 @@ Partial Friend Class FormJoinGame
 
     Private Sub ChooseAi()
         Dim browseFile As New OpenFileDialog
-        Dim aiStartPath As String = Application.StartupPath & "\AIs"
+        Dim aiStartPath As String = Application.StartupPath & AiSubfolder
         browseFile.Title = strOpenSettings
         browseFile.InitialDirectory = aiStartPath
         browseFile.Filter = strAiFilter

@@ -29,7 +29,7 @@ Namespace Gameplay.Forms
             _savedData = New OptionsData
             _players = inPlayers
 
-            _userAppDir = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "MeltaNia Poker Suite")
+            _userAppDir = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), AppDataDir)
         End Sub
 
         Protected ReadOnly Property SavedData() As OptionsData
