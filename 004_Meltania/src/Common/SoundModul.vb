@@ -64,10 +64,10 @@ Module SoundModul
         ' is stored as 112, 17, 1, 0. This consumes LaengeSound, so it must come after the copy
         ' loop.
         For i = 0 To 3
-            Dim zz As Byte
-            zz = LaengeSound Mod 256
-            Soundmischbyte(66 + i) = CByte(zz)
-            LaengeSound -= zz
+            Dim lengthByte As Byte
+            lengthByte = LaengeSound Mod 256
+            Soundmischbyte(66 + i) = lengthByte
+            LaengeSound -= lengthByte
             LaengeSound = CInt(Fix(LaengeSound / 256))
         Next
 
@@ -121,10 +121,10 @@ Module SoundModul
 
         ' Same little-endian length write as in PlaySoundKartenGeben: four bytes at offset 66.
         For i = 0 To 3
-            Dim zz As Byte
-            zz = LaengeSound Mod 256
-            Soundmischbyte(66 + i) = CByte(zz)
-            LaengeSound -= zz
+            Dim lengthByte As Byte
+            lengthByte = LaengeSound Mod 256
+            Soundmischbyte(66 + i) = lengthByte
+            LaengeSound -= lengthByte
             LaengeSound = CInt(Fix(LaengeSound / 256))
         Next
 
@@ -212,7 +212,7 @@ Module SoundModul
         SyncLock PinnedSoundLock
             Dim neu As Runtime.InteropServices.GCHandle = Runtime.InteropServices.GCHandle.Alloc(inSound, Runtime.InteropServices.GCHandleType.Pinned)
             Try
-                Call SafeNativeMethods.PLaySound(inSound, IntPtr.Zero, 7)
+                Call SafeNativeMethods.PLaySound(inSound, IntPtr.Zero, SndAsync Or SndNodefault Or SndMemory)
             Catch
                 neu.Free()
                 Throw
