@@ -56,19 +56,19 @@ Friend Class FromChooseCard
     Private Sub SuitClicked()
         ' Shows the 13 ranks of the chosen suit. Each picture gets index base + offset, so suit 3
         ' gives 26 for Pct02 up to 38 for Pct14.
-        Pct02.Image = CType(New Card(((_faceselected - 1) * 13)).Image, Image)
-        Pct03.Image = CType(New Card(((_faceselected - 1) * 13) + 1).Image, Image)
-        Pct04.Image = CType(New Card(((_faceselected - 1) * 13) + 2).Image, Image)
-        Pct05.Image = CType(New Card(((_faceselected - 1) * 13) + 3).Image, Image)
-        Pct06.Image = CType(New Card(((_faceselected - 1) * 13) + 4).Image, Image)
-        Pct07.Image = CType(New Card(((_faceselected - 1) * 13) + 5).Image, Image)
-        Pct08.Image = CType(New Card(((_faceselected - 1) * 13) + 6).Image, Image)
-        Pct09.Image = CType(New Card(((_faceselected - 1) * 13) + 7).Image, Image)
-        Pct10.Image = CType(New Card(((_faceselected - 1) * 13) + 8).Image, Image)
-        Pct11.Image = CType(New Card(((_faceselected - 1) * 13) + 9).Image, Image)
-        Pct12.Image = CType(New Card(((_faceselected - 1) * 13) + 10).Image, Image)
-        Pct13.Image = CType(New Card(((_faceselected - 1) * 13) + 11).Image, Image)
-        Pct14.Image = CType(New Card(((_faceselected - 1) * 13) + 12).Image, Image)
+        Pct02.Image = New Card(((_faceselected - 1) * 13)).Image
+        Pct03.Image = New Card(((_faceselected - 1) * 13) + 1).Image
+        Pct04.Image = New Card(((_faceselected - 1) * 13) + 2).Image
+        Pct05.Image = New Card(((_faceselected - 1) * 13) + 3).Image
+        Pct06.Image = New Card(((_faceselected - 1) * 13) + 4).Image
+        Pct07.Image = New Card(((_faceselected - 1) * 13) + 5).Image
+        Pct08.Image = New Card(((_faceselected - 1) * 13) + 6).Image
+        Pct09.Image = New Card(((_faceselected - 1) * 13) + 7).Image
+        Pct10.Image = New Card(((_faceselected - 1) * 13) + 8).Image
+        Pct11.Image = New Card(((_faceselected - 1) * 13) + 9).Image
+        Pct12.Image = New Card(((_faceselected - 1) * 13) + 10).Image
+        Pct13.Image = New Card(((_faceselected - 1) * 13) + 11).Image
+        Pct14.Image = New Card(((_faceselected - 1) * 13) + 12).Image
 
         ' If a rank was picked first, changing the suit rebuilds the card under the new suit.
         If _numberselected > 0 Then
@@ -78,7 +78,7 @@ Friend Class FromChooseCard
             ' Whether the card is already in use is decided by the deck's entry, not by the new
             ' Card object. A card in use is shown grey and cannot be confirmed.
             If Not _deck.GetCard(_cardselected(True)).InUse Then
-                _resultcardbox.Image = CType(_cardselected.Image, Image)
+                _resultcardbox.Image = _cardselected.Image
                 BtnSelect.Enabled = True
             Else
                 _resultcardbox.SetGrayImage(_cardselected.Image)
@@ -96,7 +96,7 @@ Friend Class FromChooseCard
             ' the back was chosen (-1).
             _cardselected = New Card((_faceselected - 1) * 13 + inFaceNumber - 2)
             If Not _deck.GetCard(_cardselected(True)).InUse Then
-                _resultcardbox.Image = CType(_cardselected.Image, Image)
+                _resultcardbox.Image = _cardselected.Image
                 BtnSelect.Enabled = True
             Else
                 _resultcardbox.SetGrayImage(_cardselected.Image)
@@ -147,22 +147,22 @@ Friend Class FromChooseCard
         MakeAllSuitesBorderStylesNone()
 
         ' Puts back the plain rank pictures, because no suit applies to the back.
-        Pct02.Image = CType(My.Resources._2, Image)
-        Pct03.Image = CType(My.Resources._3, Image)
-        Pct04.Image = CType(My.Resources._4, Image)
-        Pct05.Image = CType(My.Resources._5, Image)
-        Pct06.Image = CType(My.Resources._6, Image)
-        Pct07.Image = CType(My.Resources._7, Image)
-        Pct08.Image = CType(My.Resources._8, Image)
-        Pct09.Image = CType(My.Resources._9, Image)
-        Pct10.Image = CType(My.Resources._10, Image)
-        Pct11.Image = CType(My.Resources.jack, Image)
-        Pct12.Image = CType(My.Resources.queen, Image)
-        Pct13.Image = CType(My.Resources.king, Image)
-        Pct14.Image = CType(My.Resources.ace, Image)
+        Pct02.Image = My.Resources._2
+        Pct03.Image = My.Resources._3
+        Pct04.Image = My.Resources._4
+        Pct05.Image = My.Resources._5
+        Pct06.Image = My.Resources._6
+        Pct07.Image = My.Resources._7
+        Pct08.Image = My.Resources._8
+        Pct09.Image = My.Resources._9
+        Pct10.Image = My.Resources._10
+        Pct11.Image = My.Resources.jack
+        Pct12.Image = My.Resources.queen
+        Pct13.Image = My.Resources.king
+        Pct14.Image = My.Resources.ace
         PctBack.BorderStyle = BorderStyle.Fixed3D
 
-        _resultcardbox.Image = CType(My.Resources.back, Image)
+        _resultcardbox.Image = My.Resources.back
 
         ' The back is never checked against the deck, so it can always be confirmed.
         BtnSelect.Enabled = True
@@ -177,7 +177,7 @@ Friend Class FromChooseCard
         ' from an old choice.
         _faceselected = 0
         _numberselected = 0
-        _resultcardbox.Image = CType(My.Resources.Sprache.ChooseCard, Image)
+        _resultcardbox.Image = My.Resources.Sprache.ChooseCard
         GrpResultcard.Focus()
     End Sub
 
