@@ -53,15 +53,11 @@ Friend MustInherit Class Calculation
                                     .WorkerSupportsCancellation = True
                                     }
 
-        Dim dwh As New DoWorkEventHandler(AddressOf BackgroundWorkerDoWork)
-        Dim pch As New ProgressChangedEventHandler(AddressOf BackgroundWorkerProgressesChanged)
-        Dim rcwh As New RunWorkerCompletedEventHandler(AddressOf BackGroundWorkerWorkCompleted)
-
         ' When the worker is started from a Windows Forms UI thread, ProgressChanged and
         ' RunWorkerCompleted run on that thread, not on the worker thread.
-        AddHandler _backgroundWorker.DoWork, dwh
-        AddHandler _backgroundWorker.ProgressChanged, pch
-        AddHandler _backgroundWorker.RunWorkerCompleted, rcwh
+        AddHandler _backgroundWorker.DoWork, AddressOf BackgroundWorkerDoWork
+        AddHandler _backgroundWorker.ProgressChanged, AddressOf BackgroundWorkerProgressesChanged
+        AddHandler _backgroundWorker.RunWorkerCompleted, AddressOf BackGroundWorkerWorkCompleted
 
 
         _nrPlayers = inSpieleranzahl

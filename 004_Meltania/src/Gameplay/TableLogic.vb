@@ -586,7 +586,7 @@ Namespace Gameplay
         ''' Returns False if the user declines, in which case nothing is changed.
         ''' </summary>
         Friend Function QuitGame() As Boolean
-            If _formOptions.MessageBoxDetail > CInt(MessageFrequency.NoMsgBoxes) Then
+            If _formOptions.MessageBoxDetail > MessageFrequency.NoMsgBoxes Then
                 If MsgBox(My.Resources.Sprache.strQuit, MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Resources.Sprache.strHeadlineQuit) = MsgBoxResult.No Then
                     Return False
                 End If
