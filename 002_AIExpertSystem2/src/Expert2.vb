@@ -3498,11 +3498,11 @@ Public Class Expert2
         If HandValue > HandRank.TwoPairs Then
             ' Two pairs are judged by how many of the pairs lie on the board
             ' (NrPairsOnBridge). When exactly one does, AdditionalInfo refines the choice.
-            Dim myStuff As TwoPairsCheckResult = TwoPairsCheck()
+            Dim twoPairs As TwoPairsCheckResult = TwoPairsCheck()
             If CurrentHandState.GetCurrentPlayer.GetOwesPotts = 0 Then
                 ' With no pair on the board and nothing owed, a suited board bets; otherwise a
                 ' coin flip picks between betting and checking.
-                If myStuff.NrPairsOnBridge = 0 Then
+                If twoPairs.NrPairsOnBridge = 0 Then
                     If IsBridgeSuited() = True Then
                         Return MakeRaiseDecision(0.8, 1.2)
                     Else
@@ -3514,8 +3514,8 @@ Public Class Expert2
                             Return CheckOrCall()
                         End If
                     End If
-                ElseIf myStuff.NrPairsOnBridge = 1 Then
-                    Select Case myStuff.AdditionalInfo
+                ElseIf twoPairs.NrPairsOnBridge = 1 Then
+                    Select Case twoPairs.AdditionalInfo
                         Case TwoPairsSituation.LeastKickerOnBridge
                             Return MakeRaiseDecision(0.8, 1.2)
                         Case TwoPairsSituation.LeastTwoNotOnBridge
@@ -3531,10 +3531,10 @@ Public Class Expert2
                 End If
             Else
                 ' When owing with no board pair, the bot raises instead of calling.
-                If myStuff.NrPairsOnBridge = 0 Then
+                If twoPairs.NrPairsOnBridge = 0 Then
                     Return MakeRaiseDecision(0.8, 1.2)
-                ElseIf myStuff.NrPairsOnBridge = 1 Then
-                    Select Case myStuff.AdditionalInfo
+                ElseIf twoPairs.NrPairsOnBridge = 1 Then
+                    Select Case twoPairs.AdditionalInfo
                         Case TwoPairsSituation.LeastKickerOnBridge
                             Return CheckOrCall()
                         Case TwoPairsSituation.LeastTwoNotOnBridge
@@ -3555,9 +3555,9 @@ Public Class Expert2
         If HandValue > HandRank.ThreeOfAKind Then
             ' A ThreeOfAKindCheck result of 0 checks when free and folds when owing. Any other
             ' value bets (or flips a coin) when free, and calls when owing.
-            Dim myAss As Integer = ThreeOfAKindCheck()
+            Dim threeOfAKind As Integer = ThreeOfAKindCheck()
             If CurrentHandState.GetCurrentPlayer.GetOwesPotts = 0 Then
-                If myAss = 0 Then
+                If threeOfAKind = 0 Then
                     Return CheckOrCall()
                 Else
                     If IsBridgeSuited() = True Then
@@ -3573,7 +3573,7 @@ Public Class Expert2
                     End If
                 End If
             Else
-                If myAss = 0 Then
+                If threeOfAKind = 0 Then
                     Return Fold()
                 Else
                     Return CheckOrCall()
@@ -3813,14 +3813,14 @@ Public Class Expert2
         End If
         ' TWO PAIRS
         If HandValue > HandRank.TwoPairs Then
-            Dim myStuff As TwoPairsCheckResult = TwoPairsCheck()
+            Dim twoPairs As TwoPairsCheckResult = TwoPairsCheck()
             If CurrentHandState.GetCurrentPlayer.GetOwesPotts = 0 Then
-                If myStuff.NrPairsOnBridge = 0 Then
+                If twoPairs.NrPairsOnBridge = 0 Then
                     ' On the turn, a free two pair with no board pair always bets. The flop
                     ' flips a coin when the board is not suited.
                     Return MakeRaiseDecision(0.8, 1.2)
-                ElseIf myStuff.NrPairsOnBridge = 1 Then
-                    Select Case myStuff.AdditionalInfo
+                ElseIf twoPairs.NrPairsOnBridge = 1 Then
+                    Select Case twoPairs.AdditionalInfo
                         Case TwoPairsSituation.LeastKickerOnBridge
                             Return MakeRaiseDecision(0.8, 1.2)
                         Case TwoPairsSituation.LeastTwoNotOnBridge
@@ -3834,10 +3834,10 @@ Public Class Expert2
                     Return CheckOrCall()
                 End If
             Else
-                If myStuff.NrPairsOnBridge = 0 Then
+                If twoPairs.NrPairsOnBridge = 0 Then
                     Return MakeRaiseDecision(0.8, 1.2)
-                ElseIf myStuff.NrPairsOnBridge = 1 Then
-                    Select Case myStuff.AdditionalInfo
+                ElseIf twoPairs.NrPairsOnBridge = 1 Then
+                    Select Case twoPairs.AdditionalInfo
                         Case TwoPairsSituation.LeastKickerOnBridge
                             Return CheckOrCall()
                         Case TwoPairsSituation.LeastTwoNotOnBridge
@@ -3860,9 +3860,9 @@ Public Class Expert2
         End If
         ' Trips
         If HandValue > HandRank.ThreeOfAKind Then
-            Dim myAss As Integer = ThreeOfAKindCheck()
+            Dim threeOfAKind As Integer = ThreeOfAKindCheck()
             If CurrentHandState.GetCurrentPlayer.GetOwesPotts = 0 Then
-                If myAss = 0 Then
+                If threeOfAKind = 0 Then
                     Return CheckOrCall()
                 Else
                     ' On the turn, free trips with a non-zero ThreeOfAKindCheck always bet,
@@ -3870,7 +3870,7 @@ Public Class Expert2
                     Return MakeRaiseDecision(0.8, 1.2)
                 End If
             Else
-                If myAss = 0 Then
+                If threeOfAKind = 0 Then
                     Return Fold()
                 Else
                     Return CheckOrCall()
@@ -4001,18 +4001,18 @@ Public Class Expert2
         End If
         ' TWO PAIRS
         If HandValue > HandRank.TwoPairs Then
-            Dim myStuff As TwoPairsCheckResult = TwoPairsCheck()
+            Dim twoPairs As TwoPairsCheckResult = TwoPairsCheck()
             If CurrentHandState.GetCurrentPlayer.GetOwesPotts = 0 Then
                 ' A free two pair with no board pair checks instead of betting when
                 ' NrMostBridgeColor is VierzahnOpfer.
-                If myStuff.NrPairsOnBridge = 0 Then
+                If twoPairs.NrPairsOnBridge = 0 Then
                     If NrMostBridgeColor() = BridgeColorOnTable.VierzahnOpfer Then
                         Return CheckOrCall()
                     Else
                         Return MakeRaiseDecision(0.8, 1.2)
                     End If
-                ElseIf myStuff.NrPairsOnBridge = 1 Then
-                    Select Case myStuff.AdditionalInfo
+                ElseIf twoPairs.NrPairsOnBridge = 1 Then
+                    Select Case twoPairs.AdditionalInfo
                         Case TwoPairsSituation.LeastKickerOnBridge
                             Return MakeRaiseDecision(0.8, 1.2)
                         Case TwoPairsSituation.LeastTwoNotOnBridge
@@ -4043,10 +4043,10 @@ Public Class Expert2
                 If NrMostBridgeColor() = BridgeColorOnTable.VierzahnOpfer Then
                     Return Fold()
                 Else
-                    If myStuff.NrPairsOnBridge = 0 Then
+                    If twoPairs.NrPairsOnBridge = 0 Then
                         Return CheckOrCall()
-                    ElseIf myStuff.NrPairsOnBridge = 1 Then
-                        Select Case myStuff.AdditionalInfo
+                    ElseIf twoPairs.NrPairsOnBridge = 1 Then
+                        Select Case twoPairs.AdditionalInfo
                             Case TwoPairsSituation.LeastKickerOnBridge
                                 Return CheckOrCall()
                             ' When owing on the river, LeastTwoNotOnBridge folds, while
@@ -4066,9 +4066,9 @@ Public Class Expert2
         End If
         ' Trips
         If HandValue > HandRank.ThreeOfAKind Then
-            Dim myAss As Integer = ThreeOfAKindCheck()
+            Dim threeOfAKind As Integer = ThreeOfAKindCheck()
             If CurrentHandState.GetCurrentPlayer.GetOwesPotts = 0 Then
-                If myAss = 0 Then
+                If threeOfAKind = 0 Then
                     Return CheckOrCall()
                 Else
                     Return MakeRaiseDecision(0.8, 1.2)
@@ -4076,7 +4076,7 @@ Public Class Expert2
             Else
                 ' Owing trips fold on a ThreeOfAKindCheck of 0. Any other value calls unless
                 ' NrMostBridgeColor is VierzahnOpfer.
-                If myAss = 0 Then
+                If threeOfAKind = 0 Then
                     Return Fold()
                 Else
                     If NrMostBridgeColor() = BridgeColorOnTable.VierzahnOpfer Then

@@ -101,28 +101,28 @@ Friend Class DetailPictureBox
         ' Shifts left 5 px per character. "12.5 %" has 6 characters and starts at 6, while "100.0
         ' %" has 7 and starts at 1.
         Dim xLeft As Integer = Convert.ToInt32(36 - Len(myString) * 5)  'Calculate X left border for writeing
-        Dim polygnoPoint(3) As PointF
+        Dim polygonPoints(3) As PointF
         ' Each box is 64 px wide and shifted by enum value × 64. For example, value 1 draws from x
         ' 64 to 128.
         Dim addForBottom As Integer = Convert.ToInt32(inWinLossOrTie) * 64
 
         'prepare black points for square
-        polygnoPoint(0) = New PointF(0 + addForBottom, 26)
-        polygnoPoint(1) = New PointF(64 + addForBottom, 26)
-        polygnoPoint(2) = New PointF(64 + addForBottom, 56)
-        polygnoPoint(3) = New PointF(0 + addForBottom, 56)
+        polygonPoints(0) = New PointF(0 + addForBottom, 26)
+        polygonPoints(1) = New PointF(64 + addForBottom, 26)
+        polygonPoints(2) = New PointF(64 + addForBottom, 56)
+        polygonPoints(3) = New PointF(0 + addForBottom, 56)
 
         'draw black square
-        inObjGraphics.FillPolygon(Brushes.Black, polygnoPoint)
+        inObjGraphics.FillPolygon(Brushes.Black, polygonPoints)
 
         'prepare white points for inside draw
-        polygnoPoint(0) = New PointF(3 + addForBottom, 29)
-        polygnoPoint(1) = New PointF(61 + addForBottom, 29)
-        polygnoPoint(2) = New PointF(61 + addForBottom, 53)
-        polygnoPoint(3) = New PointF(3 + addForBottom, 53)
+        polygonPoints(0) = New PointF(3 + addForBottom, 29)
+        polygonPoints(1) = New PointF(61 + addForBottom, 29)
+        polygonPoints(2) = New PointF(61 + addForBottom, 53)
+        polygonPoints(3) = New PointF(3 + addForBottom, 53)
 
         'draw white square
-        inObjGraphics.FillPolygon(Brushes.White, polygnoPoint)
+        inObjGraphics.FillPolygon(Brushes.White, polygonPoints)
 
         ' Brown is used only for a value outside the three known cases.
         Dim whichBrush As Brush = Brushes.Brown

@@ -385,9 +385,9 @@ Namespace Gameplay
             End If
             ' Remembered so cards are re-shown or hidden only when OpenHanded actually changed in
             ' the dialog.
-            Dim tforChange As Boolean = FormOfflineOptions.OpenHanded
+            Dim openHandedBefore As Boolean = FormOfflineOptions.OpenHanded
             If TableFormOptions.ShowMeAsDialog() = DialogResult.OK Then
-                If Not tforChange = FormOfflineOptions.OpenHanded Then
+                If Not openHandedBefore = FormOfflineOptions.OpenHanded Then
                     TablePlayersManager.ShowOrHideCards(CurrentHandState, FormOfflineOptions.OpenHanded)
                 End If
                 ' Acts only when it is the hero's turn.

@@ -338,7 +338,7 @@ Friend NotInheritable Class ServerTableLogic
     ''' </summary>
     Protected Overrides Function DealCardToBridge() As LanguageStrings
         Dim returntext As New LanguageStrings(Environment.NewLine, False, True)
-        Dim texti As String
+        Dim dealtText As String
         ' Any other stage falls through and returns only a newline.
         Select Case CurrentHandState.GetHandStage
             Case StageOfHand.Flop
@@ -349,21 +349,21 @@ Friend NotInheritable Class ServerTableLogic
                 ' text instead.
                 CurrentHandState.DealFlop(FlopMode.JustDeal)
                 ServerPlayersManager.SpreadFlop(CurrentHandState.TableBridge)
-                texti = CurrentHandState.DealFlop(FlopMode.JustOptical)
-                returntext.AddString(texti, False, True)
+                dealtText = CurrentHandState.DealFlop(FlopMode.JustOptical)
+                returntext.AddString(dealtText, False, True)
 
             Case StageOfHand.Turn
 
                 Common.SoundModul.PlaySoundKartenGeben(1, TableFormOptions.Sounds, TableFormOptions.MessageBoxDetail)
-                texti = CurrentHandState.DealTurn()
-                returntext.AddString(texti, False, True)
+                dealtText = CurrentHandState.DealTurn()
+                returntext.AddString(dealtText, False, True)
                 ServerPlayersManager.SpreadTurn(CurrentHandState.TableBridge)
 
             Case Enums.StageOfHand.River
 
                 Common.SoundModul.PlaySoundKartenGeben(1, TableFormOptions.Sounds, TableFormOptions.MessageBoxDetail)
-                texti = CurrentHandState.DealRiver()
-                returntext.AddString(texti, False, True)
+                dealtText = CurrentHandState.DealRiver()
+                returntext.AddString(dealtText, False, True)
                 ServerPlayersManager.SpreadRiver(CurrentHandState.TableBridge)
         End Select
 
