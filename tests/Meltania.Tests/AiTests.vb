@@ -132,7 +132,7 @@ Public Class AiTests
             For Each seat As TablePlayer In table.TablePlayersManager.Players
                 If seat.SeatNumber > 0 Then DirectCast(seat, OfflineAiTablePlayer).UsedKi = table.AiManager.GetAiFromFileName(plugIn.FileLocation)
             Next
-            ' Six seats: the plug-ins' tables do not know ten players still in on the turn.
+            ' Six seats; the full table's turn has its own test below.
             table.DeactivateDoesNotPlayAtBegin(6)
             Dim aiLog As TextBoxBase = AiLogOf(table)
             RunTableStep(table, "InitGame")
