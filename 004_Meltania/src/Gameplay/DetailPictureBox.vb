@@ -10,11 +10,6 @@ Friend Class DetailPictureBox
     ''' </summary>
     Private _percentages As Single()
 
-    ''' <summary>
-    ''' The bitmap last created by WriteMyPercentageString, released when replaced.
-    ''' </summary>
-    Private _percentageBitmap As Bitmap
-
     Public Sub New()
         Dock = DockStyle.Fill
         BackColor = Color.FromArgb(211, 211, 211)
@@ -63,9 +58,9 @@ Friend Class DetailPictureBox
                                     System.Drawing.Imaging.PixelFormat.Format32bppArgb)
         Using objGraphics As Graphics = Graphics.FromImage(objBitmap)
             objGraphics.DrawImage(My.Resources.gray, 0, 0, img_Width, img_Height)
+            Dim oldImage As Image = Image
             Image = objBitmap
-            If _percentageBitmap IsNot Nothing Then _percentageBitmap.Dispose()
-            _percentageBitmap = objBitmap
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             'print WIN TIE LOSS in picture box
             Dim fontSize As Integer
             Dim fs As FontStyle
