@@ -140,13 +140,10 @@ Namespace Gameplay.Players
                 ' Runs on a pool thread. Up to ten workers can be in here at the same time, one
                 ' per receiver.
                 SpreadInfo.SpreadMe()
-            Catch ex As Exception When (TypeOf ex Is SendFailedException OrElse TypeOf ex Is NoAnswerException _
-                OrElse TypeOf ex Is InvalidRemoteAnswerException OrElse TypeOf ex Is ReceiveFailedException)
+            Catch ex As Exception When Not TypeOf ex Is ManualStopListeningException
                 ' Failures are turned into a result. On success e.Result stays Nothing, and the
                 ' completion handler reads that as delivered. A manual stop reaches the handler
                 ' as e.Error instead.
-                e.Result = SpreadInfo
-            Catch ex As Exception When Not TypeOf ex Is ManualStopListeningException
                 e.Result = SpreadInfo
             End Try
         End Sub
