@@ -386,7 +386,6 @@ Namespace Gameplay.Players
             Dim result(4, 4) As Integer
             If addToThisMatrix IsNot Nothing Then result = DirectCast(addToThisMatrix.Clone, Integer(,))
             Dim doneMovesCount = _doneMoves.Count
-            Dim talliedCount As Integer = 0
             For j As Integer = doneMovesCount - 1 To 0 Step -1
                 Dim currMove = _doneMoves(j)
                 Dim MovenrOfNr = currMove.DoneInHandNr
@@ -406,9 +405,8 @@ Namespace Gameplay.Players
                 result(currStage, currTypeOfMove) += 1          ' Add to moves of player in that stage.
                 result(StageOfHand.Count, currTypeOfMove) += 1  ' Add to all moves of player.
                 result(currStage, StageOfHand.Count) += 1       ' Add to all moves in that stage of player.
-                talliedCount += 1
+                result(StageOfHand.Count, StageOfHand.Count) += 1  ' Add to all moves of player in all stages.
             Next
-            result(StageOfHand.Count, StageOfHand.Count) += talliedCount
             Return result
         End Function
 
