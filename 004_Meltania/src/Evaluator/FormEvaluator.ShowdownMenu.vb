@@ -75,7 +75,6 @@ Partial Class FormEvaluator
                 outPutStream.SetLength(0)
 
                 inDoc.Save(outPutStream)
-                outPutStream.Close()
             End Using
 
         Catch ex As FileNotFoundException
@@ -157,19 +156,18 @@ Partial Class FormEvaluator
             ' Parse the file and validate each of the nodes.
             Do While rdr.Read()
                 If _xmlParseErrorOccured Then
-                    rdr.Close()
                     Return False
                 End If
             Loop
         Catch ex As XmlException
-            rdr.Close()
             ShowMsgBox(ex.Message, False)
             Return False
+        Finally
+            ' The reader must be closed before LoadXml reopens the same file for read-write
+            ' access, because the reader's open handle only shares reading.
+            rdr.Close()
         End Try
 
-        ' The reader must be closed before LoadXml reopens the same file for read-write access,
-        ' because the reader's open handle only shares reading.
-        rdr.Close()
         Try
             doc = LoadXml()
         Catch ex As Exception When TypeOf ex Is XmlException _
