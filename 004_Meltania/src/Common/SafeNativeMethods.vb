@@ -11,12 +11,8 @@ Friend NotInheritable Class SafeNativeMethods
     ''' <summary>
     ''' This returns the number of waveform output devices. Zero means there is nothing to play on.
     ''' </summary>
-    Friend Shared Function waveOutGetNumDevs() As Long
-        Return waveOutGetNumDevsNative()
-    End Function
-
-    <DllImport("Winmm.dll", EntryPoint:="waveOutGetNumDevs")> _
-    Private Shared Function waveOutGetNumDevsNative() As UInteger
+    <DllImport("Winmm.dll")> _
+    Friend Shared Function waveOutGetNumDevs() As UInteger
     End Function
 
     ' The PlaySound function plays a waveform sound. The waveform sound for 
