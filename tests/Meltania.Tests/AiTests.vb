@@ -147,11 +147,7 @@ Public Class AiTests
                 Dim logLine As String = aiLog.Text.TrimEnd().Split(ControlChars.Lf).Last()
                 Assert.StartsWith(inName & " " & stage.ToString & ": 50.0% / 5.0%, " & current.CalcMyHandValue & " -> " & decision.GetKIsTip, logLine)
                 ' Everybody checks or calls, so the table goes on to the next stage.
-                Dim nextPlayer As TablePlayer = current
-                Do
-                    nextPlayer.DoDecisionReady(If(nextPlayer.GetOwesPotts = 0, DirectCast(New DecisionCheck(Nothing, nextPlayer), Decision), New DecisionCall(Nothing, nextPlayer)))
-                    nextPlayer = nextPlayer.DoTheDecision
-                Loop While nextPlayer IsNot Nothing
+                CheckOrCallRound(current)
                 If stage <> StageOfHand.River Then
                     RunTableStep(table, "EndStage")
                     RunTableStep(table, "StartTheNextStage")
@@ -171,11 +167,7 @@ Public Class AiTests
             RunTableStep(table, "StartTheNextStage")
             ' All ten check or call to the turn, which then shows 2C 7D 9S JH.
             For Each stage As StageOfHand In {StageOfHand.Preflop, StageOfHand.Flop}
-                Dim nextPlayer As TablePlayer = table.CurrentHandState.GetCurrentPlayer
-                Do
-                    nextPlayer.DoDecisionReady(If(nextPlayer.GetOwesPotts = 0, DirectCast(New DecisionCheck(Nothing, nextPlayer), Decision), New DecisionCall(Nothing, nextPlayer)))
-                    nextPlayer = nextPlayer.DoTheDecision
-                Loop While nextPlayer IsNot Nothing
+                CheckOrCallRound(table.CurrentHandState.GetCurrentPlayer)
                 RunTableStep(table, "EndStage")
                 RunTableStep(table, "StartTheNextStage")
             Next
@@ -220,6 +212,17 @@ Public Class AiTests
     Private Shared Function AiLogOf(inTable As TableLogic) As TextBoxBase
         Return Find(Of TextBoxBase)(DirectCast(GetType(TableLogic).GetField("_formDebugWindow", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(inTable), Form), "TxtDebug")
     End Function
+
+    ''' <summary>
+    ''' Everybody from inFirst on checks or calls until the betting round ends.
+    ''' </summary>
+    Private Shared Sub CheckOrCallRound(inFirst As TablePlayer)
+        Dim nextPlayer As TablePlayer = inFirst
+        Do
+            nextPlayer.DoDecisionReady(If(nextPlayer.GetOwesPotts = 0, DirectCast(New DecisionCheck(Nothing, nextPlayer), Decision), New DecisionCall(Nothing, nextPlayer)))
+            nextPlayer = nextPlayer.DoTheDecision
+        Loop While nextPlayer IsNot Nothing
+    End Sub
 
     ''' <summary>
     ''' Runs one step of the table's own game loop (what its worker thread would do).
