@@ -206,6 +206,14 @@ Public Class AiTests
             Assert.Same(swapped, decision.ConcernedPlayer)
             ' ExpertOne notes the pockets it decides from, and the log line ends with them.
             Assert.EndsWith(" " & swapped.GetPocket(0).Name & " " & swapped.GetPocket(1).Name, AiLogOf(table).Text.TrimEnd())
+            ' A change for the acting seat waits out its turn, also when the stage ends on it and no
+            ' player is current.
+            Dim other As Ai = table.AiManager.AIs.First(Function(a) a.Name <> "AiExpertOne")
+            Dim change As Task = Task.Run(Sub() table.OfflinePlayersManager.ChangeAiForPlayers(Enumerable.Range(1, 9).Select(Function(seat) If(seat = swapped.SeatNumber, other, Nothing)).ToArray(), table.AiManager))
+            Threading.Thread.Sleep(500)
+            RunTableStep(table, "EndStage")
+            change.Wait()
+            Assert.Equal(other.Name, DirectCast(swapped, OfflineAiTablePlayer).UsedKi.Name)
         End Using
     End Sub
 

@@ -172,8 +172,8 @@ Namespace Gameplay.Players
                         ' While this seat is acting, the calling thread polls every 200 ms, still
                         ' holding _clickLock, until the turn moves on. The Ai is therefore never
                         ' swapped in the middle of its own turn.
-                        If GetHeroPlayer.TableLogic.CurrentHandState.GetCurrentPlayer.Equals(myAiPlayer) Then
-                            Do While GetHeroPlayer.TableLogic.CurrentHandState.GetCurrentPlayer.Equals(myAiPlayer)
+                        If myAiPlayer.Equals(GetHeroPlayer.TableLogic.CurrentHandState.GetCurrentPlayer) Then
+                            Do While myAiPlayer.Equals(GetHeroPlayer.TableLogic.CurrentHandState.GetCurrentPlayer)
                                 System.Threading.Thread.Sleep(200)
                             Loop
                         End If
